@@ -26,7 +26,7 @@ Public NotInheritable Class FAboutBox
 
         'MyLicensingCode
 
-        Dim sSubKey As String = "SOFTWARE\\Selvavan\\DimensionalModeler\\1.0"
+        Dim sSubKey As String = CRegistrationCheck.RegistrySubKey
         Dim RegKey As RegistryKey
         Dim nresult As Integer
         Dim strCheckString As String

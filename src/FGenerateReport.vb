@@ -38,6 +38,74 @@ Public Class FGenerateReport
         oPara.Range.Text = ""
     End Sub
 
+    ''' <summary>
+    ''' Writes the summary document of the open model through Word: its name, description and
+    ''' notes, its subject areas, its measure groups with their facts and the dimensions they use,
+    ''' and its dimensions with their attributes. The document is saved to OutputFile, Word is
+    ''' closed and so is this form.
+    ''' </summary>
+    Private Sub GenerateReport(ByVal OutputFile As String)
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            lblProgress.Text = "Starting Word.."
+            oWord = CreateObject("Word.Application")
+            oWord.Visible = False
+            oDoc = oWord.Documents.Add
+
+            lblProgress.Text = "Writing model.."
+            AddText("Model: " & MyModel.Name, True)
+            AddText(MyModel.Description)
+            AddText(MyModel.Notes)
+            AddLine()
+
+            lblProgress.Text = "Writing subject areas.."
+            AddText("Subject Areas", True)
+            For Each sa As CModel.SubjectArea In MyModel.SubjectAreas
+                AddText(sa.SubjectAreaName & " (" & sa.AnalysisArea & ")")
+            Next
+            AddLine()
+
+            lblProgress.Text = "Writing measure groups.."
+            AddText("Measure Groups", True)
+            For Each mg As CModel.MeasureGroup In MyModel.MeasureGroups
+                AddText(mg.MeasureGroupName, True)
+                For Each f As CModel.Fact In mg.Facts
+                    AddText("Fact: " & f.Name)
+                Next
+                For Each du As CModel.DimensionUsage In mg.DimensionUsages
+                    AddText("Dimension: " & du.DimensionName)
+                Next
+            Next
+            AddLine()
+
+            lblProgress.Text = "Writing dimensions.."
+            AddText("Dimensions", True)
+            For Each d As CModel.Dimension In MyModel.Dimensions
+                AddText(d.DimensionName, True)
+                For Each a As CModel.Attribute In d.Attributes
+                    AddText("Attribute: " & a.Name)
+                Next
+            Next
+
+            lblProgress.Text = "Saving.."
+            oDoc.SaveAs(OutputFile)
+            oDoc.Close()
+            oWord.Quit()
+            Me.Close()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub AddText(ByVal Text As String, Optional ByVal Bold As Boolean = False)
+        Dim oPara As Microsoft.Office.Interop.Word.Paragraph
+
+        oPara = oDoc.Content.Paragraphs.Add
+        oPara.Range.Text = Text
+        oPara.Range.Font.Bold = Bold
+    End Sub
+
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFinish.Click
         ' The text box is used as typed; only the dialog adds the .docx extension.
         ReportOutputFile = txtOutput.Text

@@ -63,6 +63,20 @@ Public Class FMatrix
             UpdateDimensionUsagesforMeasureGroup(i)
         Next
     End Sub
+    ''' <summary>
+    ''' True when the named measure group has a usage of the named dimension.
+    ''' </summary>
+    Private Function CheckUsage(ByVal MeasureGroupName As String, ByVal DimensionName As String) As Boolean
+        Dim DimID As Guid = GetGUIDFromDimension(DimensionName)
+        For Each mg As CModel.MeasureGroup In MyModel.MeasureGroups
+            If mg.MeasureGroupName = MeasureGroupName Then
+                For Each du As CModel.DimensionUsage In mg.DimensionUsages
+                    If du.DimensionID = DimID Then Return True
+                Next
+            End If
+        Next
+        Return False
+    End Function
     Private Function FindDimUInOldDimU(ByRef OldDimU As List(Of CModel.DimensionUsage), ByVal Guid As Guid) As Integer
         For i = 0 To OldDimU.Count - 1
             If OldDimU(i).DimensionID = Guid Then
@@ -112,7 +126,7 @@ Public Class FMatrix
                     Dim DimID As Guid = GetGUIDFromDimension(grdMatrix.Columns(i).HeaderText)
                     'If the dimension does not exist we will try to create it
                     iPos = -1
-                    For iO = 0 To OldDimU.Count - 1
+                    For iO As Integer = 0 To OldDimU.Count - 1
                         If OldDimU(iO).DimensionID = DimID Then
                             iPos = iO
                             newDimU = New CModel.DimensionUsage

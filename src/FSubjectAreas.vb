@@ -19,7 +19,7 @@ Public Class FSubjectAreas
         grdSubjectAreas.RowCount = MyModel.SubjectAreas.Count + 1
         For i = 0 To MyModel.SubjectAreas.Count - 1
             grdSubjectAreas.Item(COL_ID, i).Value = MyModel.SubjectAreas(i).ID
-            grdSubjectAreas.Item(COL_SUBJECT_AREA, i).Value = MyModel.SubjectAreas(i).SubjectArea
+            grdSubjectAreas.Item(COL_SUBJECT_AREA, i).Value = MyModel.SubjectAreas(i).SubjectAreaName
             grdSubjectAreas.Item(COL_ANALYSIS_AREAS, i).Value = MyModel.SubjectAreas(i).AnalysisArea
             grdSubjectAreas.Item(COL_NOTES, i).Value = MyModel.SubjectAreas(i).Notes
             s = ""
@@ -149,7 +149,7 @@ Public Class FSubjectAreas
             For i = 0 To grdSubjectAreas.RowCount - 2
                 If grdSubjectAreas.Item(COL_SUBJECT_AREA, i).Value Is Nothing Then grdSubjectAreas.Item(COL_SUBJECT_AREA, i).Value = "[New]"
                 newSubjetArea = New CModel.SubjectArea
-                newSubjetArea.SubjectArea = grdSubjectAreas.Item(COL_SUBJECT_AREA, i).Value
+                newSubjetArea.SubjectAreaName = grdSubjectAreas.Item(COL_SUBJECT_AREA, i).Value
                 newSubjetArea.AnalysisArea = grdSubjectAreas.Item(COL_ANALYSIS_AREAS, i).Value
                 newSubjetArea.Notes = grdSubjectAreas.Item(COL_NOTES, i).Value
                 If grdSubjectAreas.Item(0, i).Value Is Nothing Then                  'ID is empty so this is a new subject area

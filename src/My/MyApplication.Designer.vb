@@ -26,6 +26,16 @@ Namespace My
             Me.SplashScreen = New Global.DModeller.FAboutBox()
         End Sub
 
+        ''' <summary>
+        ''' Mono's Visual Basic runtime has no ClickOnce deployment, so this member stands in for the
+        ''' one it lacks; as for a program that was not network deployed, asking for it throws.
+        ''' </summary>
+        Public Shadows ReadOnly Property Deployment() As Object
+            Get
+                Throw New InvalidOperationException("This application was not deployed through ClickOnce.")
+            End Get
+        End Property
+
         Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As StartupEventArgs) Handles Me.Startup
 
         End Sub

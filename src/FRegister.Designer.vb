@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class FLicenseForm
+Partial Class FRegister
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -28,6 +28,7 @@ Partial Class FLicenseForm
         Me.evaluationState = New System.Windows.Forms.TextBox()
         Me.txtAvailableWhenUnlocked = New System.Windows.Forms.TextBox()
         Me.Button1 = New System.Windows.Forms.Button()
+        Me.chkProxy = New System.Windows.Forms.CheckBox()
         Me.SuspendLayout()
         '
         'License
@@ -76,18 +77,29 @@ Partial Class FLicenseForm
         Me.Button1.Text = "Continue Evalution"
         Me.Button1.UseVisualStyleBackColor = True
         '
-        'FLicenseForm
+        'chkProxy
+        '
+        Me.chkProxy.AutoSize = True
+        Me.chkProxy.Location = New System.Drawing.Point(90, 236)
+        Me.chkProxy.Name = "chkProxy"
+        Me.chkProxy.Size = New System.Drawing.Size(170, 17)
+        Me.chkProxy.TabIndex = 6
+        Me.chkProxy.Text = "Connect through a proxy server"
+        Me.chkProxy.UseVisualStyleBackColor = True
+        '
+        'FRegister
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(776, 262)
+        Me.Controls.Add(Me.chkProxy)
         Me.Controls.Add(Me.Button1)
         Me.Controls.Add(Me.txtAvailableWhenUnlocked)
         Me.Controls.Add(Me.evaluationState)
         Me.Controls.Add(Me.UnlockKey)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.License)
-        Me.Name = "FLicenseForm"
+        Me.Name = "FRegister"
         Me.Text = "Register for Community Edition License:"
         Me.ResumeLayout(False)
         Me.PerformLayout()
@@ -99,4 +111,5 @@ Partial Class FLicenseForm
     Friend WithEvents evaluationState As System.Windows.Forms.TextBox
     Friend WithEvents txtAvailableWhenUnlocked As System.Windows.Forms.TextBox
     Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents chkProxy As System.Windows.Forms.CheckBox
 End Class

@@ -1,4 +1,4 @@
-Public Class FLicenseForm
+Public Class FRegister
 
     ''' <summary>
     ''' Continuing the evaluation only closes the form; none of the entered fields are read.

@@ -1,0 +1,73 @@
+Imports DModeller
+
+Public Class StartTests
+
+    <Fact>
+    Public Sub FirstRunOpensMainWindowWithWhatsNew()
+        ' Mono's help viewer is missing, and it says so in a message box.
+        UI.Answer(UI.Ok())
+        UI.Run(Sub()
+                   Dim f As FModeller = App.Restart(firstRun:=True)
+                   Assert.Equal("Dimensional Modeler (Unregistered)", f.Text)
+                   Assert.Equal("Models", f.treeExplorer.Nodes(0).Text)
+                   Assert.Equal("Ready", f.tssStatus.Text)
+                   Assert.Contains("What's New", App.Documents(f))
+                   Assert.Equal(App.Settings.LastVersionRun, DModeller.My.MyProject.Application.Info.Version.ToString)
+               End Sub)
+        Assert.Empty(UI.Unanswered)
+    End Sub
+
+    <Fact>
+    Public Sub LaterRunOpensNoWhatsNew()
+        UI.Answer()
+        UI.Run(Sub() Assert.DoesNotContain("What's New", App.Documents(App.Restart())))
+        Assert.Empty(UI.Unanswered)
+    End Sub
+
+    <Fact>
+    Public Sub OptionsSavedWithOkSurviveRestart()
+        UI.Answer(Sub(d)
+                      Dim o As FOptions = CType(d, FOptions)
+                      o.chkShowGUID.Checked = True
+                      o.btnDimAuditReset.PerformClick()
+                      o.OK_Button.PerformClick()
+                  End Sub)
+        UI.Run(Sub()
+                   App.Settings.ShowGUIDS = False
+                   App.Settings.DimAuditColumns(0) = "Other|bit"
+                   App.Restart().OptionsToolStripMenuItem.PerformClick()
+               End Sub)
+        Dim saved As New DModeller.My.MySettings()
+        Assert.True(saved.ShowGUIDS)
+        Assert.Equal(6, saved.DimAuditColumns.Count)
+        Assert.Equal("ETL_ID|int", saved.DimAuditColumns(0))
+        Assert.Equal("ETL_ETLDate|datetime", saved.DimAuditColumns(5))
+    End Sub
+
+    <Fact>
+    Public Sub ViewMenuHidesAndShowsToolbarAndStatusBar()
+        UI.Run(Sub()
+                   Dim f As FModeller = App.Restart()
+                   f.ToolBarToolStripMenuItem.PerformClick()
+                   f.StatusBarToolStripMenuItem.PerformClick()
+                   Assert.False(f.tsModel.Visible)
+                   Assert.False(f.StatusStrip.Visible)
+                   f.ToolBarToolStripMenuItem.PerformClick()
+                   f.StatusBarToolStripMenuItem.PerformClick()
+                   Assert.True(f.tsModel.Visible)
+                   Assert.True(f.StatusStrip.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExitKeepsSizeAndPlaceForNextStart()
+        UI.Run(Sub()
+                   Dim f As FModeller = App.Restart()
+                   f.SetBounds(40, 30, 700, 500)
+                   f.ExitToolStripMenuItem.PerformClick()
+                   Assert.True(f.IsDisposed)
+                   Dim again As FModeller = App.Restart()
+                   Assert.Equal(New Drawing.Rectangle(40, 30, 700, 500), again.Bounds)
+               End Sub)
+    End Sub
+End Class
