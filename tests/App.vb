@@ -28,6 +28,45 @@ Friend Module App
         Return current
     End Function
 
+    ''' <summary>
+    ''' A new folder for the model files of one test.
+    ''' </summary>
+    Public Function NewFolder() As String
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "dmodeller-" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    ''' <summary>
+    ''' Makes a new model through the toolbar's New, answering the wizard and its file dialog.
+    ''' </summary>
+    Public Sub NewModel(ByVal f As FModeller, ByVal name As String, ByVal path As String)
+        UI.Answer(Sub(d)
+                      CType(d, FNewWizard).txtName.Text = name
+                      UI.Click(d, "OK")
+                  End Sub, UI.ChooseFile(path))
+        f.tsbNew.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Selects the explorer node at the path of texts below "Models", as a click does.
+    ''' </summary>
+    Public Function SelectNode(ByVal f As FModeller, ByVal ParamArray texts() As String) As TreeNode
+        Dim node As TreeNode = f.treeExplorer.Nodes(0)
+        For Each t As String In texts
+            node = node.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = t)
+        Next
+        f.treeExplorer.SelectedNode = node
+        Return node
+    End Function
+
+    ''' <summary>
+    ''' The form hosted by the selected document tab.
+    ''' </summary>
+    Public Function ActiveEditor(ByVal f As FModeller) As Form
+        Return CType(f.DocMgr.ActiveTabbedDocument.Controls(0), Form)
+    End Function
+
     Public Function Documents(ByVal f As FModeller) As List(Of String)
         Dim names As New List(Of String)
         For Each d As TD.SandDock.DockControl In f.DocMgr.GetDockControls(TD.SandDock.DockSituation.Document)

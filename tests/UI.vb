@@ -77,6 +77,8 @@ Public NotInheritable Class UI
     End Sub
 
     Private Shared Sub AnswerDialog(ByVal sender As Object, ByVal e As EventArgs)
+        ' A dialog that was closed may be shown again, and is answered again then.
+        answered.RemoveWhere(Function(x) Not x.Visible)
         For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
             If f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f) Then
                 answered.Add(f)
@@ -111,5 +113,17 @@ Public NotInheritable Class UI
 
     Public Shared Function Ok() As Action(Of Form)
         Return Sub(d) Click(d, "OK")
+    End Function
+
+    ''' <summary>
+    ''' Answers Mono's open or save file dialog with a full path.
+    ''' </summary>
+    Public Shared Function ChooseFile(ByVal path As String) As Action(Of Form)
+        Return Sub(d)
+                   For Each c As Control In d.Controls
+                       If c.GetType() Is GetType(ComboBox) AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = path
+                   Next
+                   If Not Click(d, "Save") Then Click(d, "Open")
+               End Sub
     End Function
 End Class
