@@ -83,8 +83,9 @@ Public Class CModel
     End Class
 
     ''' <summary>
-    ''' Add_Type 0 adds the surrogate key and the audit columns, 1 adds only the key and 2 adds only
-    ''' the audit columns; any other value leaves Columns empty after the clear below.
+    ''' Add_Type 0 adds the surrogate key and the audit columns, 1 adds only the key and 2 appends
+    ''' only the audit columns to the columns already there; any other value leaves Columns empty
+    ''' after the clear below.
     ''' </summary>
     Sub AddNewDimAuditColumns(ByVal Dimension As Dimension, ByVal Add_Type As Integer)
 
@@ -97,7 +98,7 @@ Public Class CModel
         'First remove all columns from the specified dimension. It is 
         'assumed that if triggered, the subroutine should totally reset 
         'the audit columns...
-        Dimension.Columns.Clear()
+        If Add_Type <> 2 Then Dimension.Columns.Clear()
 
         'First add the dimension surrogate key column
         If Add_Type = 0 Or Add_Type = 1 Then

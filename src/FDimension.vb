@@ -36,6 +36,7 @@ Public Class FDimension
         ' The extra row is the grid's new-row line, as in the list editors.
         grdAttributes.RowCount = dim1.Attributes.Count + 1
         For i As Integer = 0 To dim1.Attributes.Count - 1
+            grdAttributes.Rows(i).Tag = dim1.Attributes(i)
             grdAttributes(COL_ID, i).Value = dim1.Attributes(i).ID
             grdAttributes(COL_NAME, i).Value = dim1.Attributes(i).Name
             grdAttributes(COL_DESC, i).Value = dim1.Attributes(i).Description
@@ -65,6 +66,7 @@ Public Class FDimension
     Friend Shared Sub LoadColumnGrid(ByVal grid As DataGridView, ByVal Columns As List(Of CModel.Column))
         grid.RowCount = Columns.Count + 1
         For i As Integer = 0 To Columns.Count - 1
+            grid.Rows(i).Tag = Columns(i)
             grid(COL_ID, i).Value = Columns(i).ID
             grid(COL_NAME, i).Value = Columns(i).ColumnName
             grid(COL_DATATYPE, i).Value = Columns(i).DataType
@@ -75,18 +77,18 @@ Public Class FDimension
     End Sub
 
     ''' <summary>
-    ''' The columns in grid order. A column already in OldColumns keeps its other fields; a row with
-    ''' no ID gets a new one, and a blank name becomes "[New]".
+    ''' The columns in grid order. Each row keeps its column, with its other fields, in its Tag; a
+    ''' new row gets a new column and ID, and a blank name becomes "[New]".
     ''' </summary>
-    Friend Shared Function ColumnsFromGrid(ByVal grid As DataGridView, ByVal OldColumns As List(Of CModel.Column)) As List(Of CModel.Column)
+    Friend Shared Function ColumnsFromGrid(ByVal grid As DataGridView) As List(Of CModel.Column)
         Dim Columns As New List(Of CModel.Column)
         For i As Integer = 0 To grid.RowCount - 2
             If grid(COL_NAME, i).Value Is Nothing Then grid(COL_NAME, i).Value = "[New]"
-            Dim rowID As Object = grid(COL_ID, i).Value
-            Dim col As CModel.Column = OldColumns.Find(Function(c) c.ID.Equals(rowID))
+            Dim col As CModel.Column = grid.Rows(i).Tag
             If col Is Nothing Then
                 col = New CModel.Column
                 col.ID = Guid.NewGuid
+                grid.Rows(i).Tag = col
                 grid(COL_ID, i).Value = col.ID
             End If
             col.ColumnName = grid(COL_NAME, i).Value
@@ -98,22 +100,22 @@ Public Class FDimension
     End Function
 
     ''' <summary>
-    ''' Rebuilds the dimension's attributes and columns from the grids, in grid order.
+    ''' Rebuilds the dimension's attributes and columns from the grids, in grid order. Each row keeps
+    ''' its attribute in its Tag, since attributes made from a dropped table share an empty ID.
     ''' </summary>
     Private Sub UpdateDimension()
         Dim dim1 As CModel.Dimension = CurrentDimension()
         If dim1 Is Nothing Then Exit Sub
         ' Cleared so that the "[New]" and ID writes below do not come back in here.
         bGridReady = False
-        Dim oldAttributes As List(Of CModel.Attribute) = dim1.Attributes
         dim1.Attributes = New List(Of CModel.Attribute)
         For i As Integer = 0 To grdAttributes.RowCount - 2
             If grdAttributes(COL_NAME, i).Value Is Nothing Then grdAttributes(COL_NAME, i).Value = "[New]"
-            Dim rowID As Object = grdAttributes(COL_ID, i).Value
-            Dim attr As CModel.Attribute = oldAttributes.Find(Function(a) a.ID.Equals(rowID))
+            Dim attr As CModel.Attribute = grdAttributes.Rows(i).Tag
             If attr Is Nothing Then
                 attr = New CModel.Attribute
                 attr.ID = Guid.NewGuid
+                grdAttributes.Rows(i).Tag = attr
                 grdAttributes(COL_ID, i).Value = attr.ID
             End If
             attr.Name = grdAttributes(COL_NAME, i).Value
@@ -121,7 +123,7 @@ Public Class FDimension
             attr.Key = CBool(grdAttributes(COL_KEY, i).Value)
             dim1.Attributes.Add(attr)
         Next
-        dim1.Columns = ColumnsFromGrid(grdColumns, dim1.Columns)
+        dim1.Columns = ColumnsFromGrid(grdColumns)
         dim1.Notes = txtNotes.Text
         MyModel.ModelChanged = True
         bGridReady = True

@@ -34,6 +34,8 @@ Public Class FDimensions
             grdDimensions.Columns(0).Visible = False
         End If
 
+        ' .NET makes the first row current when the grid fills; Mono waits for a click.
+        grdDimensions.CurrentCell = grdDimensions(COL_NAME, 0)
         bdimensionGridReady = True
 
     End Sub
@@ -113,8 +115,9 @@ Public Class FDimensions
 
     Public Sub InsertRow()
         MyModel.ModelChanged = True
-        ' At least one row must be selected. The blank row goes above the first selected row.
-        Dim Index As Integer = grdDimensions.SelectedRows(0).Index
+        ' The blank row goes above the current row, the row a click selects. Mono leaves the
+        ' new-row line out of SelectedRows, so an empty grid has no selected row to go by.
+        Dim Index As Integer = grdDimensions.CurrentRow.Index
         grdDimensions.Rows.Insert(Index, 1)
         ' The rebuild gives the blank row the name "[New]" and a new ID.
         UpdateDimensionModel()

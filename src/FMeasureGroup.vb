@@ -29,6 +29,7 @@ Public Class FMeasureGroup
         If mg Is Nothing Then Exit Sub
         grdFacts.RowCount = mg.Facts.Count + 1
         For i As Integer = 0 To mg.Facts.Count - 1
+            grdFacts.Rows(i).Tag = mg.Facts(i)
             grdFacts(COL_ID, i).Value = mg.Facts(i).ID
             grdFacts(COL_NAME, i).Value = mg.Facts(i).Name
             grdFacts(COL_TYPE, i).Value = mg.Facts(i).Type
@@ -56,22 +57,22 @@ Public Class FMeasureGroup
     End Sub
 
     ''' <summary>
-    ''' Rebuilds the measure group's facts and columns from the grids, in grid order.
+    ''' Rebuilds the measure group's facts and columns from the grids, in grid order; each row keeps
+    ''' its fact in its Tag.
     ''' </summary>
     Private Sub UpdateMeasureGroup()
         Dim mg As CModel.MeasureGroup = CurrentMeasureGroup()
         If mg Is Nothing Then Exit Sub
         ' Cleared so that the "[New]" and ID writes below do not come back in here.
         bGridReady = False
-        Dim oldFacts As List(Of CModel.Fact) = mg.Facts
         mg.Facts = New List(Of CModel.Fact)
         For i As Integer = 0 To grdFacts.RowCount - 2
             If grdFacts(COL_NAME, i).Value Is Nothing Then grdFacts(COL_NAME, i).Value = "[New]"
-            Dim rowID As Object = grdFacts(COL_ID, i).Value
-            Dim fact As CModel.Fact = oldFacts.Find(Function(f) f.ID.Equals(rowID))
+            Dim fact As CModel.Fact = grdFacts.Rows(i).Tag
             If fact Is Nothing Then
                 fact = New CModel.Fact
                 fact.ID = Guid.NewGuid
+                grdFacts.Rows(i).Tag = fact
                 grdFacts(COL_ID, i).Value = fact.ID
             End If
             fact.Name = grdFacts(COL_NAME, i).Value
@@ -79,7 +80,7 @@ Public Class FMeasureGroup
             fact.Description = grdFacts(COL_DESC, i).Value
             mg.Facts.Add(fact)
         Next
-        mg.Columns = FDimension.ColumnsFromGrid(grdColumns, mg.Columns)
+        mg.Columns = FDimension.ColumnsFromGrid(grdColumns)
         mg.Notes = txtNotes.Text
         MyModel.ModelChanged = True
         bGridReady = True

@@ -48,6 +48,8 @@ Public Class FMeasureGroups
         Else
             grdMeasureGroups.Columns(0).Visible = False
         End If
+        ' .NET makes the first row current when the grid fills; Mono waits for a click.
+        grdMeasureGroups.CurrentCell = grdMeasureGroups.Item(COL_NAME, 0)
         bMeasureGroupGridReady = True
     End Sub
 
@@ -113,8 +115,9 @@ Public Class FMeasureGroups
         End If
     End Sub
     Public Sub InsertRow()
-        ' Needs at least one selected row; the new row goes above the first selected row.
-        Dim nRow As Integer = grdMeasureGroups.SelectedRows(0).Index()
+        ' The new row goes above the current row, the row a click selects. Mono leaves the
+        ' new-row line out of SelectedRows, so an empty grid has no selected row to go by.
+        Dim nRow As Integer = grdMeasureGroups.CurrentRow.Index()
         grdMeasureGroups.Rows.Insert(nRow, 1)
         ' A default type is set so the model never stores a group without a type.
         grdMeasureGroups.Item(COL_TYPE, nRow).Value = "Standard"

@@ -42,6 +42,8 @@ Public Class FSubjectAreas
         Else
             grdSubjectAreas.Columns(0).Visible = False
         End If
+        ' .NET makes the first row current when the grid fills; Mono waits for a click.
+        grdSubjectAreas.CurrentCell = grdSubjectAreas.Item(COL_SUBJECT_AREA, 0)
         ' Set only once the grid is filled, so the CellValueChanged events raised while loading do
         ' not rebuild the model.
         bGridReady = True
@@ -118,9 +120,10 @@ Public Class FSubjectAreas
     End Sub
 
     Public Sub InsertRow()
-        ' The empty row goes in above the first selected row, and the model rebuild gives it
-        ' "[New]" and a fresh ID.
-        Dim rowIndex As Integer = grdSubjectAreas.SelectedRows(0).Index
+        ' The empty row goes in above the current row, the row a click selects, and the model
+        ' rebuild gives it "[New]" and a fresh ID. Mono leaves the new-row line out of
+        ' SelectedRows, so an empty grid has no selected row to go by.
+        Dim rowIndex As Integer = grdSubjectAreas.CurrentRow.Index
         grdSubjectAreas.Rows.Insert(rowIndex, 1)
         UpdateSubjectAreasModel()
         FModeller.UpdateSubjectAreasNodes()

@@ -90,9 +90,11 @@ Module MGlobals
     End Function
 
     ''' <summary>
-    ''' A deep copy of a Serializable model object, made by serializing and reading it back.
+    ''' A deep copy of a Serializable model object, made by serializing and reading it back;
+    ''' Nothing, such as a diagram location not yet placed, stays Nothing.
     ''' </summary>
     Public Function CloneObject(ByVal Source As Object) As Object
+        If Source Is Nothing Then Return Nothing
         Using ms As New MemoryStream()
             Dim bf As New BinaryFormatter()
             bf.Serialize(ms, Source)

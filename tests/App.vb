@@ -75,3 +75,39 @@ Friend Module App
         Return names
     End Function
 End Module
+
+''' <summary>
+''' Raises a control's events through its own protected On... methods, as Windows Forms does for
+''' a key press or a drop.
+''' </summary>
+Friend Module Raise
+    Public Sub [Event](ByVal target As Control, ByVal method As String, ByVal args As EventArgs)
+        Dim m As Reflection.MethodInfo = target.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public, Nothing, {args.GetType()}, Nothing)
+        m.Invoke(target, {args})
+    End Sub
+
+    Public Sub KeyDown(ByVal target As Control, ByVal key As Keys)
+        [Event](target, "OnKeyDown", New KeyEventArgs(key))
+    End Sub
+
+    ''' <summary>
+    ''' Drops a tree node on the grid's last row, the new-row line.
+    ''' </summary>
+    Public Sub DropOnLastRow(ByVal grid As DataGridView, ByVal node As TreeNode)
+        Dim r As Drawing.Rectangle = grid.GetCellDisplayRectangle(1, grid.RowCount - 1, False)
+        Dim p As Drawing.Point = grid.PointToScreen(New Drawing.Point(r.X + r.Width \ 2, r.Y + r.Height \ 2))
+        [Event](grid, "OnDragDrop", New DragEventArgs(New DataObject(node), 0, p.X, p.Y, DragDropEffects.Copy, DragDropEffects.Copy))
+    End Sub
+
+    ''' <summary>
+    ''' A table node of the database tree, tag 26, whose child nodes are its loaded columns.
+    ''' </summary>
+    Public Function TableNode(ByVal f As DModeller.FModeller, ByVal name As String, ByVal ParamArray columns() As String) As TreeNode
+        Dim holder As New TreeNode()
+        Dim table As TreeNode = f.AddTreeViewNode(holder.Nodes, name, DModeller.MGlobals.NodeType.DatabaseTable, "", "")
+        For Each c As String In columns
+            f.AddTreeViewNode(table.Nodes, c, DModeller.MGlobals.NodeType.DatabaseColumn, "(int, null)", "Shop.main." & name & "." & c)
+        Next
+        Return table
+    End Function
+End Module
