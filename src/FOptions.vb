@@ -27,13 +27,15 @@ Public Class FOptions
         ' Reordering the items changes what existing saved values mean.
         cboRenderer.SelectedIndex = CInt(My.Settings.RendererType)
 
-        grdDimensionColumns.RowCount = My.Settings.DimAuditColumns.Count
+        ' One row more than the entries: the grid's last row is its new-row line, whose values Mono
+        ' does not keep.
+        grdDimensionColumns.RowCount = My.Settings.DimAuditColumns.Count + 1
         For i = 0 To My.Settings.DimAuditColumns.Count - 1
             grdDimensionColumns.Item(0, i).Value = MGlobals.First(My.Settings.DimAuditColumns(i).ToString)
             grdDimensionColumns.Item(1, i).Value = MGlobals.Second(My.Settings.DimAuditColumns(i).ToString)
         Next
 
-        grdColumnFacts.RowCount = My.Settings.FactAuditColumns.Count
+        grdColumnFacts.RowCount = My.Settings.FactAuditColumns.Count + 1
         For i = 0 To My.Settings.FactAuditColumns.Count - 1
             grdColumnFacts.Item(0, i).Value = MGlobals.First(My.Settings.FactAuditColumns(i).ToString)
             grdColumnFacts.Item(1, i).Value = MGlobals.Second(My.Settings.FactAuditColumns(i).ToString)
@@ -67,14 +69,15 @@ Public Class FOptions
         ' The list is cleared and rebuilt, so grid row order becomes the order the audit columns
         ' are appended in.
         My.Settings.DimAuditColumns.Clear()
-        For i = 0 To grdDimensionColumns.RowCount - 1
+        ' The last row is the empty new-row line.
+        For i = 0 To grdDimensionColumns.RowCount - 2
             ' Each entry is stored as name & "|" & type, the form that Load splits back into two
             ' cells.
             My.Settings.DimAuditColumns.Add(grdDimensionColumns.Item(0, i).Value & "|" & grdDimensionColumns.Item(1, i).Value)
         Next
 
         My.Settings.FactAuditColumns.Clear()
-        For i = 0 To grdColumnFacts.RowCount - 1
+        For i = 0 To grdColumnFacts.RowCount - 2
             My.Settings.FactAuditColumns.Add(grdColumnFacts.Item(0, i).Value & "|" & grdColumnFacts.Item(1, i).Value)
         Next
 
@@ -110,7 +113,7 @@ Public Class FOptions
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFactAuditReset.Click
         grdColumnFacts.Rows.Clear()
-        grdColumnFacts.RowCount = 6
+        grdColumnFacts.RowCount = 7
         grdColumnFacts.Item(0, 0).Value = "ETL_ID"
         grdColumnFacts.Item(1, 0).Value = "int"
 
@@ -132,7 +135,7 @@ Public Class FOptions
 
     Private Sub btnDimAuditReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDimAuditReset.Click
         grdDimensionColumns.Rows.Clear()
-        grdDimensionColumns.RowCount = 6
+        grdDimensionColumns.RowCount = 7
         grdDimensionColumns.Item(0, 0).Value = "ETL_ID"
         grdDimensionColumns.Item(1, 0).Value = "int"
 

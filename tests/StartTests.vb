@@ -29,7 +29,9 @@ Public Class StartTests
         UI.Answer(Sub(d)
                       Dim o As FOptions = CType(d, FOptions)
                       o.chkShowGUID.Checked = True
+                      o.treeOptions.SelectedNode = o.treeOptions.Nodes(2).Nodes(0)
                       o.btnDimAuditReset.PerformClick()
+                      o.grdDimensionColumns.Item(1, 0).Value = "bigint"
                       o.OK_Button.PerformClick()
                   End Sub)
         UI.Run(Sub()
@@ -38,10 +40,10 @@ Public Class StartTests
                    App.Restart().OptionsToolStripMenuItem.PerformClick()
                End Sub)
         Dim saved As New DModeller.My.MySettings()
+        saved.Reload()
         Assert.True(saved.ShowGUIDS)
-        Assert.Equal(6, saved.DimAuditColumns.Count)
-        Assert.Equal("ETL_ID|int", saved.DimAuditColumns(0))
-        Assert.Equal("ETL_ETLDate|datetime", saved.DimAuditColumns(5))
+        Assert.Equal({"ETL_ID|bigint", "ETL_StartDate|int", "ETL_EndDate|int", "ETL_UpdatedBy|varchar(20)", "ETL_RowChangeReason|varchar(20)", "ETL_ETLDate|datetime"}, saved.DimAuditColumns.Cast(Of String)().ToArray())
+        UI.Run(Sub() App.Settings.Reload())
     End Sub
 
     <Fact>

@@ -17,6 +17,17 @@ Namespace My
             End If
         End Sub
 
+        ''' <summary>
+        ''' Mono writes a collection setting only when it was set anew, and writes it empty when it
+        ''' was changed in place, as FOptions changes the audit columns; setting them again first
+        ''' keeps their entries.
+        ''' </summary>
+        Public Overrides Sub Save()
+            Me("DimAuditColumns") = Me("DimAuditColumns")
+            Me("FactAuditColumns") = Me("FactAuditColumns")
+            MyBase.Save()
+        End Sub
+
         Public Shared ReadOnly Property [Default]() As MySettings
             Get
                 If Not addedHandler Then
