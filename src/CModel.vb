@@ -245,7 +245,8 @@ Public Class CModel
     <Serializable()> _
     Public Class DatasourceConnection
         ''' <summary>
-        ''' ExecuteQuery treats 0 as OLE DB and 1 as ODBC.
+        ''' The index of the dialog's data source type: OpenDBConnection and ExecuteQuery treat 0 and 1
+        ''' as OLE DB, 2 as SqlClient, 3 as OracleClient and 4 to 6 as ODBC.
         ''' </summary>
         Public ConnectionType As Integer
         Public ConnectionName As String

@@ -354,7 +354,9 @@ Public Class FDatasource
     Private oracleConn As OracleClient.OracleConnection
     Private oracleDB As New OracleClient.OracleConnection
     Private OleDBConnection As OleDb.OleDbConnection
-    Private OleDBDB As New OleDb.OleDbConnection
+    ' Made when an OLE DB connection is tested: Mono's OleDbConnection throws as it is made, and
+    ' made here it would stop the dialog from opening.
+    Private OleDBDB As OleDb.OleDbConnection
     Private OdbcConnection As Odbc.OdbcConnection
     Private OdbcDB As New Odbc.OdbcConnection
 
@@ -464,6 +466,7 @@ Public Class FDatasource
                     ' Sales;. The stored type 0 string uses the SQLOLEDB provider instead.
                     ConnString = "Provider=SQLNCLI10;" & ConnString & "Initial Catalog = " & cboDatabases.Text & ";"
             End Select
+            If OleDBDB Is Nothing Then OleDBDB = New OleDb.OleDbConnection
             OleDBDB.ConnectionString = ConnString
             OleDBDB.Open()
             Clipboard.SetText(ConnString)
@@ -658,6 +661,12 @@ Public Class FDatasource
                         txtODBCUsername.Text = EditConn.UserName
                         txtODBCPassword.Text = EditConn.Password
                         txtODBCName.Text = EditConn.ConnectionName
+                        ' A source made from a connection string has no DSN name; its string is the
+                        ' saved one without the Uid and Pwd that OK appends.
+                        If EditConn.ODBCDSNName = "" Then
+                            rdoODBCConnectionString.Checked = True
+                            txtODBCConnectionString.Text = Microsoft.VisualBasic.Left(EditConn.ConnectionString, InStrRev(EditConn.ConnectionString, ";Uid=") - 1)
+                        End If
                 End Select
 
         End Select

@@ -632,6 +632,7 @@ Partial Class FModeller
         '
         'AutoConnectToolStripMenuItem
         '
+        Me.AutoConnectToolStripMenuItem.CheckOnClick = True
         Me.AutoConnectToolStripMenuItem.Name = "AutoConnectToolStripMenuItem"
         Me.AutoConnectToolStripMenuItem.Size = New System.Drawing.Size(146, 22)
         Me.AutoConnectToolStripMenuItem.Text = "Auto connect"

@@ -257,8 +257,9 @@ ByVal e As System.Windows.Forms.DragEventArgs) Handles txtQuery.DragEnter
 
         tssProgress.Text = ""
         QueryStatus.BackColor = System.Drawing.SystemColors.Info
-        ' Index 0 is always the Messages page, because Execute never removes it.
-        tabQueryResults.TabPages.Item(0).Controls.Item(0).Text = sMessages
+        ' Index 0 is always the Messages page, because Execute never removes it. Its list shows
+        ' each line of the messages.
+        lstMessages.Items.AddRange(sMessages.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries))
         ' Milliseconds / 10 gives hundredths, e.g. 1234 ms elapsed shows as "00:00:01.23". The
         ' stopwatch is reset below, so each run is timed from zero.
         tssStopWatch.Text = String.Format("{0:00}:{1:00}:{2:00}.{3:00}", MyStopWatch.Elapsed.Hours, MyStopWatch.Elapsed.Minutes, MyStopWatch.Elapsed.Seconds, MyStopWatch.Elapsed.Milliseconds / 10)

@@ -1,0 +1,169 @@
+Imports DModeller
+
+Public Class DataSourceTests
+
+    Private Shared Function Texts(ByVal nodes As TreeNodeCollection) As String()
+        Return nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub NewDataSourceWithoutModelSaysModelIsNeeded()
+        Dim title As String = Nothing
+        UI.Answer(Sub(d)
+                      title = d.Text
+                      UI.Click(d, "OK")
+                  End Sub)
+        UI.Run(Sub() App.Restart().tsbNewConnection.PerformClick())
+        Assert.Equal("Model required", title)
+    End Sub
+
+    <Fact>
+    Public Sub NewOdbcSourceShowsItsPanelTestsAndJoinsModelAndTrees()
+        Dim odbcPanel As Boolean, oraclePanel As Boolean = True, tested As String = Nothing
+        Dim database As String = Db.ShopDatabase()
+        UI.Run(Sub()
+                   Dim f As FModeller = App.Restart()
+                   App.NewModel(f, "Sales", IO.Path.Combine(App.NewFolder(), "Sales.kimball"))
+                   UI.Answer(Sub(d)
+                                 Dim ds As FDatasource = CType(d, FDatasource)
+                                 ds.cboDataSourceType.SelectedIndex = 6
+                                 odbcPanel = ds.pnlODBC.Visible
+                                 oraclePanel = ds.pnlOracle.Visible
+                                 ds.rdoODBCConnectionString.Checked = True
+                                 ds.txtODBCConnectionString.Text = "Driver=SQLite3;Database=" & database
+                                 ds.txtODBCName.Text = "Shop"
+                                 ds.btnTest.PerformClick()
+                                 ds.btnOK.PerformClick()
+                             End Sub, Sub(d)
+                                          tested = d.Text
+                                          UI.Click(d, "OK")
+                                      End Sub)
+                   f.NewExplorerTreeMenuItem.Visible = True
+                   App.SelectNode(f, "Sales", "Datasources")
+                   f.NewExplorerTreeMenuItem.PerformClick()
+                   Assert.Equal("Shop", MGlobals.MyModel.DatasourceConnections.Single().ConnectionName)
+                   Assert.Equal(6, MGlobals.MyModel.DatasourceConnections(0).ConnectionType)
+                   Assert.Equal({"Shop"}, Texts(App.SelectNode(f, "Sales", "Datasources").Nodes))
+                   Assert.Equal({"Shop"}, Texts(f.treeDatabase.Nodes(0).Nodes))
+                   Assert.Equal(50, f.treeDatabase.Nodes(0).Nodes(0).Tag)
+               End Sub)
+        Assert.True(odbcPanel)
+        Assert.False(oraclePanel)
+        Assert.Equal("Success", tested)
+    End Sub
+
+    <Fact>
+    Public Sub ExistingNameAsksBeforeItUpdates()
+        Dim asked As String = Nothing, second As String = Db.ShopDatabase()
+        UI.Run(Sub()
+                   Dim f As FModeller = Db.ModelWithShop()
+                   UI.Answer(Db.OdbcSource("Shop", second), Sub(d)
+                                                                 asked = d.Text
+                                                                 UI.Click(d, "OK")
+                                                             End Sub)
+                   f.tsbNewConnection.PerformClick()
+                   Assert.Equal(second, MGlobals.MyModel.DatasourceConnections.Single().ConnectionString.Split(";"c)(1).Substring("Database=".Length))
+                   Assert.Single(f.treeDatabase.Nodes(0).Nodes)
+               End Sub)
+        Assert.Equal("Update Exiting Datasource?", asked)
+    End Sub
+
+    <Fact>
+    Public Sub EditReopensFilledInAndOkReplaces()
+        Dim shown As String = Nothing
+        UI.Run(Sub()
+                   Dim f As FModeller = Db.ModelWithShop()
+                   Dim original As String = MGlobals.MyModel.DatasourceConnections(0).ConnectionString
+                   App.SelectNode(f, "Sales", "Datasources")
+                   App.SelectNode(f, "Sales", "Datasources", "Shop")
+                   UI.Answer(Sub(d)
+                                 Dim ds As FDatasource = CType(d, FDatasource)
+                                 shown = ds.txtODBCConnectionString.Text
+                                 ds.txtODBCName.Text = "Store"
+                                 ds.btnOK.PerformClick()
+                             End Sub)
+                   f.EditExplorerTreeMenuItem.PerformClick()
+                   Assert.Equal("Store", MGlobals.MyModel.DatasourceConnections.Single().ConnectionName)
+                   Assert.Equal(original, MGlobals.MyModel.DatasourceConnections(0).ConnectionString)
+                   Assert.Equal({"Store"}, Texts(f.treeDatabase.Nodes(0).Nodes))
+                   Assert.Equal({"Store"}, Texts(App.SelectNode(f, "Sales", "Datasources").Nodes))
+                   Assert.StartsWith(shown & ";Uid=", original)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesSourceFromModelAndBothTrees()
+        UI.Run(Sub()
+                   Dim f As FModeller = Db.ModelWithShop()
+                   App.SelectNode(f, "Sales", "Datasources")
+                   App.SelectNode(f, "Sales", "Datasources", "Shop")
+                   f.DeleteExplorerTreeMenuItem.PerformClick()
+                   Assert.Empty(MGlobals.MyModel.DatasourceConnections)
+                   Assert.Empty(f.treeDatabase.Nodes(0).Nodes)
+                   Assert.Empty(App.SelectNode(f, "Sales", "Datasources").Nodes)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AutoConnectTicksOpensAndReopenedModelConnects()
+        Dim path As String = Nothing
+        UI.Run(Sub()
+                   Dim f As FModeller = Db.ModelWithShop()
+                   path = MGlobals.ModelPath
+                   App.SelectNode(f, "Sales", "Datasources")
+                   Dim node As TreeNode = App.SelectNode(f, "Sales", "Datasources", "Shop")
+                   Raise.Event(f.treeExplorer, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Right, 1, 0, 0))
+                   f.AutoConnectToolStripMenuItem.PerformClick()
+                   Assert.True(MGlobals.MyModel.DatasourceConnections(0).AutoConnect)
+                   Assert.Equal(24, f.treeDatabase.Nodes(0).Nodes(0).Tag)
+                   MGlobals.bRegistered = True
+                   f.tsbSave.PerformClick()
+                   MGlobals.bRegistered = False
+               End Sub)
+        UI.Run(Sub()
+                   Dim f As FModeller = App.Restart()
+                   f.mnuRecentModels.DropDownItems(0).PerformClick()
+                   Assert.Equal(path, MGlobals.ModelPath)
+                   Assert.Equal(24, f.treeDatabase.Nodes(0).Nodes(0).Tag)
+                   Assert.Single(MGlobals.DatabaseConnections)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ConnectAddsTablesAndViewsAndDisconnectResets()
+        UI.Run(Sub()
+                   Dim f As FModeller = Db.ModelWithShop()
+                   Dim node As TreeNode = Db.Connect(f)
+                   Assert.Equal(24, node.Tag)
+                   Assert.Equal({"Tables", "Views"}, Texts(node.Nodes))
+                   Assert.True(f.tsbDisconnect.Enabled)
+                   f.DisconnectToolStripMenuItem.PerformClick()
+                   Assert.Equal(50, node.Tag)
+                   Assert.Empty(node.Nodes)
+                   Assert.Empty(MGlobals.DatabaseConnections)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TablesOfOdbcSourceSayMonoCannotListThemAndATableListsItsColumns()
+        Dim message As String = Nothing
+        UI.Run(Sub()
+                   Dim f As FModeller = Db.ModelWithShop()
+                   Dim node As TreeNode = Db.Connect(f)
+                   UI.Answer(Sub(d)
+                                 message = d.Text
+                                 UI.Click(d, "OK")
+                             End Sub)
+                   f.treeDatabase.SelectedNode = node.Nodes(0)
+                   Assert.Empty(node.Nodes(0).Nodes)
+                   ' The table node as the tree lists it where the provider can: schema, then table.
+                   Dim schema As TreeNode = f.AddTreeViewNode(node.Nodes(0).Nodes, "main", MGlobals.NodeType.DatabaseSchema, "", "")
+                   Dim table As TreeNode = f.AddTreeViewNode(schema.Nodes, "Customer", MGlobals.NodeType.DatabaseTable, "", "")
+                   f.treeDatabase.SelectedNode = table
+                   Assert.Equal({"CustomerID", "Name", "City"}, Texts(table.Nodes))
+                   Assert.Equal(CInt(MGlobals.NodeType.DatabasePKColumn), table.Nodes(0).Tag)
+                   Assert.Equal(CInt(MGlobals.NodeType.DatabaseColumn), table.Nodes(1).Tag)
+               End Sub)
+        Assert.NotNull(message)
+    End Sub
+End Class
