@@ -1,0 +1,116 @@
+Imports DModeller
+
+Public Class QueryTests
+
+    ''' <summary>
+    ''' Opens a query window with File > New > Query, on a model whose Shop source is connected
+    ''' when connect is set.
+    ''' </summary>
+    Private Shared Function NewQuery(ByRef f As FModeller, Optional ByVal connect As Boolean = True) As FQuery
+        f = Db.ModelWithShop()
+        If connect Then Db.Connect(f)
+        f.NewQueryToolStripMenuItem.PerformClick()
+        Return CType(App.ActiveEditor(f), FQuery)
+    End Function
+
+    ''' <summary>
+    ''' Waits, with the message loop running, until the query window can execute again.
+    ''' </summary>
+    Private Shared Sub WaitForQuery(ByVal q As FQuery)
+        Dim until As Date = Date.Now.AddSeconds(20)
+        Do Until q.tsbExecute.Enabled OrElse Date.Now > until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
+    Private Shared Function Messages(ByVal q As FQuery) As String()
+        Return q.lstMessages.Items.Cast(Of Object)().Select(Function(m) m.ToString).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub NewQueryListsOpenConnections()
+        UI.Run(Sub()
+                   Dim f As FModeller = Nothing
+                   Dim q As FQuery = NewQuery(f)
+                   Assert.StartsWith("New Query ", f.DocMgr.ActiveTabbedDocument.TabText)
+                   Assert.Equal({"Shop"}, q.tsbDatasource.Items.Cast(Of Object)().Select(Function(i) i.ToString).ToArray())
+                   Assert.Equal("Shop", q.tsbDatasource.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExecuteShowsAResultTabAndTheRowCount()
+        UI.Run(Sub()
+                   Dim f As FModeller = Nothing
+                   Dim q As FQuery = NewQuery(f)
+                   q.txtQuery.Text = "SELECT Name, City FROM Customer"
+                   q.tsbExecute.PerformClick()
+                   WaitForQuery(q)
+                   Assert.Equal(2, q.tabQueryResults.TabPages.Count)
+                   Assert.Equal("Result 0", q.tabQueryResults.TabPages(1).Text)
+                   Assert.Equal(3, CType(q.tabQueryResults.TabPages(1).Controls(0), DataGridView).RowCount - 1)
+                   Assert.Contains("3 rows returned.", Messages(q))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CtrlEExecutesAndABadStatementShowsTheProviderMessage()
+        UI.Run(Sub()
+                   Dim f As FModeller = Nothing
+                   Dim q As FQuery = NewQuery(f)
+                   q.txtQuery.Text = "SELEC Name FROM Customer"
+                   Raise.KeyDown(q, Keys.Control Or Keys.E)
+                   WaitForQuery(q)
+                   Assert.Equal(1, q.tabQueryResults.TabPages.Count)
+                   Assert.Contains(Messages(q), Function(m) m.Contains("syntax error"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExecuteWithNoOpenDataSourceSaysSo()
+        UI.Run(Sub()
+                   Dim f As FModeller = Nothing
+                   Dim q As FQuery = NewQuery(f, connect:=False)
+                   q.txtQuery.Text = "SELECT 1"
+                   q.tsbExecute.PerformClick()
+                   Assert.Equal({"Please select a datasource, and connect to it, before attempting to execute a query."}, Messages(q))
+                   Assert.True(q.tsbExecute.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StopEndsTheWait()
+        UI.Run(Sub()
+                   Dim f As FModeller = Nothing
+                   Dim q As FQuery = NewQuery(f)
+                   q.txtQuery.Text = "WITH RECURSIVE c(x) AS (SELECT 1 UNION ALL SELECT x + 1 FROM c WHERE x < 3000000) SELECT COUNT(*) FROM c"
+                   q.tsbExecute.PerformClick()
+                   Assert.False(q.tsbExecute.Enabled)
+                   q.tsbStopQuery.PerformClick()
+                   Assert.True(q.tsbExecute.Enabled)
+                   Assert.False(q.tsbStopQuery.Enabled)
+                   Dim until As Date = Date.Now.AddSeconds(30)
+                   Do While q.BackgroundWorker1.IsBusy AndAlso Date.Now < until
+                       Application.DoEvents()
+                   Loop
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveAndOpenWriteAndReadSqlFiles()
+        Dim path As String = IO.Path.Combine(App.NewFolder(), "customers.sql")
+        UI.Run(Sub()
+                   Dim f As FModeller = Nothing
+                   Dim q As FQuery = NewQuery(f, connect:=False)
+                   q.txtQuery.Text = "SELECT * FROM Customer"
+                   UI.Answer(UI.ChooseFile(path))
+                   q.tsbSaveQuery.PerformClick()
+                   q.txtQuery.Text = ""
+                   UI.Answer(UI.ChooseFile(path))
+                   q.tsbOpenQuery.PerformClick()
+                   Assert.Equal("SELECT * FROM Customer", q.txtQuery.Text)
+               End Sub)
+        Assert.Equal("SELECT * FROM Customer", IO.File.ReadAllText(path))
+    End Sub
+End Class
