@@ -38,9 +38,9 @@ Public Class FMatrix
             For ii = 0 To grdMatrix.Rows.Count - 1
                 For i = 0 To grdMatrix.Columns.Count - 1
                     If CheckUsage(grdMatrix.Rows(ii).HeaderCell.Value, grdMatrix.Columns(i).HeaderText) = True Then
-                        grdMatrix.Item(i, ii).Value = TriState.True
+                        grdMatrix.Item(i, ii).Value = True
                     Else
-                        grdMatrix.Item(i, ii).Value = TriState.False
+                        grdMatrix.Item(i, ii).Value = False
                     End If
                     grdMatrix.Item(i, ii).Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 Next
@@ -118,8 +118,8 @@ Public Class FMatrix
             MyModel.MeasureGroups(Rowindex).DimensionUsages.Clear()
             Dim iPos As Integer
             For i = 0 To grdMatrix.Columns.Count - 1
-                ' After loading, the value is a TriState; after a click, it is a Boolean. Visual
-                ' Basic compares both as -1 for true.
+                ' The value is a Boolean, which a check box cell shows ticked under Mono too; Visual
+                ' Basic compares True and TriState.True both as -1.
                 If grdMatrix.Item(i, Rowindex).Value = TriState.True Then
                     'Create a dimension usage
 

@@ -148,6 +148,9 @@ Public Class EditorTests
                    Assert.Equal({"Customer", "Date"}, matrix.grdMatrix.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.HeaderText).ToArray())
                    Assert.Equal(1, matrix.grdMatrix.RowCount)
                    Tick(matrix, 1, True)
+                   App.SelectNode(f, "Sales", "Bus Matrix")
+                   Assert.Equal({False, True}, {matrix.grdMatrix(0, 0).FormattedValue, matrix.grdMatrix(1, 0).FormattedValue})
+                   matrix.grdMatrix.CurrentCell = matrix.grdMatrix(1, 0)
                    matrix.txtNotes.Text = "By order date"
                    Dim usage As CModel.DimensionUsage = MGlobals.MyModel.MeasureGroups(0).DimensionUsages.Single()
                    Assert.Equal("Date", usage.DimensionName)
