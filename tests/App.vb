@@ -29,10 +29,10 @@ Friend Module App
     End Function
 
     ''' <summary>
-    ''' A new folder for the model files of one test.
+    ''' A new folder for the model files of one test, in the home folder that the test command makes.
     ''' </summary>
     Public Function NewFolder() As String
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "dmodeller-" & Guid.NewGuid.ToString("N"))
+        Dim folder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "models", Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(folder)
         Return folder
     End Function
