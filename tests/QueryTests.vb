@@ -36,6 +36,8 @@ Public Class QueryTests
                    Assert.StartsWith("New Query ", f.DocMgr.ActiveTabbedDocument.TabText)
                    Assert.Equal({"Shop"}, q.tsbDatasource.Items.Cast(Of Object)().Select(Function(i) i.ToString).ToArray())
                    Assert.Equal("Shop", q.tsbDatasource.Text)
+                   q.tsbNewQuery.PerformClick()
+                   Assert.Equal(2, App.Documents(f).Where(Function(t) t.StartsWith("New Query ")).Count())
                End Sub)
     End Sub
 

@@ -40,10 +40,24 @@ Public NotInheritable Class UI
                                 AddHandler timer.Tick, AddressOf AnswerDialog
                                 timer.Start()
                             End Sub)
+                AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf DisposeForms
             End If
             Return host
         End SyncLock
     End Function
+
+    ''' <summary>
+    ''' Disposes the forms still open when the tests end: left to the finalizer, Mono disposes a
+    ''' tool strip's combo box off the UI thread and fails.
+    ''' </summary>
+    Private Shared Sub DisposeForms(ByVal sender As Object, ByVal e As EventArgs)
+        host.Invoke(Sub()
+                        DModeller.MGlobals.MyModel = Nothing
+                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                            f.Dispose()
+                        Next
+                    End Sub)
+    End Sub
 
     Public Shared Sub Run(ByVal action As Action)
         Dim failure As Exception = Nothing
