@@ -135,29 +135,36 @@ Public Class FDimension
     End Sub
 
     ''' <summary>
-    ''' Inserts a blank row above the current one, which the rebuild names "[New]".
+    ''' Inserts a blank row above the grid's current row; the rebuild that follows names it "[New]".
+    ''' FMeasureGroup's grids insert the same way.
     ''' </summary>
-    Private Sub InsertRow(ByVal grid As DataGridView)
+    Friend Shared Sub InsertGridRow(ByVal grid As DataGridView, ByVal rebuild As Action)
         Dim index As Integer = If(grid.CurrentRow Is Nothing, grid.RowCount - 1, grid.CurrentRow.Index)
         grid.Rows.Insert(index, 1)
-        UpdateDimension()
+        rebuild()
         grid.CurrentCell = grid(COL_NAME, index)
     End Sub
 
-    Private Sub grd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdAttributes.KeyDown, grdColumns.KeyDown
-        If e.KeyCode = Keys.Insert Then InsertRow(sender)
-    End Sub
-
-    Private Sub InsertToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InsertToolStripMenuItem.Click
-        InsertRow(mnuGrid.SourceControl)
-    End Sub
-
-    Private Sub DeleteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
-        Dim grid As DataGridView = mnuGrid.SourceControl
+    ''' <summary>
+    ''' Removes the selected rows but the new-row line, then rebuilds.
+    ''' </summary>
+    Friend Shared Sub DeleteGridRows(ByVal grid As DataGridView, ByVal rebuild As Action)
         For Each r As DataGridViewRow In grid.SelectedRows
             If Not r.IsNewRow Then grid.Rows.Remove(r)
         Next
-        UpdateDimension()
+        rebuild()
+    End Sub
+
+    Private Sub grd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdAttributes.KeyDown, grdColumns.KeyDown
+        If e.KeyCode = Keys.Insert Then InsertGridRow(sender, AddressOf UpdateDimension)
+    End Sub
+
+    Private Sub InsertToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InsertToolStripMenuItem.Click
+        InsertGridRow(mnuGrid.SourceControl, AddressOf UpdateDimension)
+    End Sub
+
+    Private Sub DeleteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
+        DeleteGridRows(mnuGrid.SourceControl, AddressOf UpdateDimension)
     End Sub
 
 End Class

@@ -91,30 +91,16 @@ Public Class FMeasureGroup
         If bGridReady Then UpdateMeasureGroup()
     End Sub
 
-    ''' <summary>
-    ''' Inserts a blank row above the current one, which the rebuild names "[New]".
-    ''' </summary>
-    Private Sub InsertRow(ByVal grid As DataGridView)
-        Dim index As Integer = If(grid.CurrentRow Is Nothing, grid.RowCount - 1, grid.CurrentRow.Index)
-        grid.Rows.Insert(index, 1)
-        UpdateMeasureGroup()
-        grid.CurrentCell = grid(COL_NAME, index)
-    End Sub
-
     Private Sub grd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdFacts.KeyDown, grdColumns.KeyDown
-        If e.KeyCode = Keys.Insert Then InsertRow(sender)
+        If e.KeyCode = Keys.Insert Then FDimension.InsertGridRow(sender, AddressOf UpdateMeasureGroup)
     End Sub
 
     Private Sub InsertToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InsertToolStripMenuItem.Click
-        InsertRow(mnuGrid.SourceControl)
+        FDimension.InsertGridRow(mnuGrid.SourceControl, AddressOf UpdateMeasureGroup)
     End Sub
 
     Private Sub DeleteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
-        Dim grid As DataGridView = mnuGrid.SourceControl
-        For Each r As DataGridViewRow In grid.SelectedRows
-            If Not r.IsNewRow Then grid.Rows.Remove(r)
-        Next
-        UpdateMeasureGroup()
+        FDimension.DeleteGridRows(mnuGrid.SourceControl, AddressOf UpdateMeasureGroup)
     End Sub
 
 End Class
