@@ -619,8 +619,8 @@ Public Class FDatasource
                 Select Case EditConn.ConnectionType
                     Case 2 'Microsoft SQL Server (SqlClient)
                         'Set Database Connection
-                        cboDatabases.Text = EditConn.DatabaseName
                         cboServers.Text = EditConn.ServerInstance
+                        cboDatabases.Text = EditConn.DatabaseName
                         rdoWinAuth.Checked = EditConn.IntegratedSecurity
                         txtUsername.Text = EditConn.UserName
                         txtPassword.Text = EditConn.Password
@@ -633,6 +633,7 @@ Public Class FDatasource
                             rdoTNS.Checked = True
                             txtOracleTNS.Text = EditConn.OracleTNS
                         Else
+                            rdoBasic.Checked = True
                             txtOracleSID.Text = EditConn.DatabaseName
                             txtOracleHostname.Text = EditConn.OracleHostName
                             txtOraclePort.Text = EditConn.OraclePort

@@ -166,4 +166,54 @@ Public Class DataSourceTests
                End Sub)
         Assert.NotNull(message)
     End Sub
+
+    ''' <summary>
+    ''' Saves a source through the data source dialog, edits it and presses OK unchanged: the stored
+    ''' connection comes back the same.
+    ''' </summary>
+    Private Shared Sub EditUnchangedKeeps(ByVal fill As Action(Of FDatasource))
+        UI.Run(Sub()
+                   Dim f As FModeller = App.Restart()
+                   App.NewModel(f, "Sales", IO.Path.Combine(App.NewFolder(), "Sales.kimball"))
+                   UI.Answer(Sub(d)
+                                 fill(CType(d, FDatasource))
+                                 CType(d, FDatasource).btnOK.PerformClick()
+                             End Sub)
+                   f.tsbNewConnection.PerformClick()
+                   Dim saved As CModel.DatasourceConnection = MGlobals.MyModel.DatasourceConnections.Single()
+                   App.SelectNode(f, "Sales", "Datasources")
+                   App.SelectNode(f, "Sales", "Datasources", saved.ConnectionName)
+                   UI.Answer(Sub(d) CType(d, FDatasource).btnOK.PerformClick())
+                   f.EditExplorerTreeMenuItem.PerformClick()
+                   Dim edited As CModel.DatasourceConnection = MGlobals.MyModel.DatasourceConnections.Single()
+                   Assert.Equal(saved.ConnectionString, edited.ConnectionString)
+                   Assert.Equal(saved.DatabaseName, edited.DatabaseName)
+                   Assert.Equal(saved.OracleTNS, edited.OracleTNS)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditedSqlServerSourceKeepsItsDatabase()
+        EditUnchangedKeeps(Sub(ds)
+                               ds.cboDataSourceType.SelectedIndex = 2
+                               ds.cboServers.Text = "dbhost,14333"
+                               ds.cboDatabases.Text = "Shop"
+                               ds.rdoSQLServerAuth.Checked = True
+                               ds.txtUsername.Text = "etl"
+                               ds.txtPassword.Text = "secret"
+                           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditedOracleBasicSourceStaysBasic()
+        EditUnchangedKeeps(Sub(ds)
+                               ds.cboDataSourceType.SelectedIndex = 3
+                               ds.txtOracleConnName.Text = "Warehouse"
+                               ds.rdoBasic.Checked = True
+                               ds.txtOracleHostname.Text = "orahost"
+                               ds.txtOraclePort.Text = "1521"
+                               ds.txtOracleSID.Text = "ORCL"
+                               ds.txtOracleUsername.Text = "etl"
+                           End Sub)
+    End Sub
 End Class
