@@ -53,6 +53,7 @@ Public Class FMatrix
         End If
         Me.Visible = True
         Me.WindowState = FormWindowState.Maximized
+        bLoading = False
     End Sub
 
     Public Sub UpdateDimensionUsages()
@@ -162,8 +163,6 @@ Public Class FMatrix
     End Sub
 
     Private Sub grdMatrix_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdMatrix.CellEndEdit
-        ' The update runs before bLoading is cleared, so the first edit after loading does not set
-        ' ModelChanged through this path.
         UpdateDimensionUsagesforMeasureGroup(e.RowIndex)
         If bLoading = True Then
             bLoading = False
@@ -198,7 +197,8 @@ Public Class FMatrix
 
     Private Sub txtNotes_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNotes.TextChanged
         ' Errors are skipped, so a cell with no matching usage (index -1) or no current row leaves
-        ' the notes alone. ModelChanged is still set.
+        ' the notes alone. ModelChanged is still set. While the grid loads, the notes are left alone.
+        If bLoading Then Exit Sub
         On Error Resume Next
         MyModel.MeasureGroups(grdMatrix.CurrentRow.Index).DimensionUsages(FindDimUFromColumn(grdMatrix.CurrentCell.RowIndex, grdMatrix.CurrentCell.ColumnIndex)).Notes = txtNotes.Text
         MyModel.ModelChanged = True

@@ -173,10 +173,6 @@ Public Class FMeasureGroups
         bMeasureGroupGridReady = True
     End Sub
 
-    Private Sub DeleteToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
-        DeleteMeasureGroup()
-    End Sub
-
     Private Sub grd_UserDeletedRow(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles grdMeasureGroups.UserDeletedRow
         FModeller.UpdateMeasureGroupNodes()
     End Sub

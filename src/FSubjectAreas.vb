@@ -14,6 +14,8 @@ Public Class FSubjectAreas
         Dim i As Integer
         Dim j As Integer
         Dim s As String
+        ' Cleared for a reload too, so that the cells written below do not rebuild the model.
+        bGridReady = False
         ' One row more than the model holds, because the grid keeps the empty new-row line last;
         ' code below never treats that last row as a subject area.
         grdSubjectAreas.RowCount = MyModel.SubjectAreas.Count + 1

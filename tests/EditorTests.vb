@@ -195,4 +195,54 @@ Public Class EditorTests
                    Assert.Empty(MGlobals.MyModel.SubjectAreas)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub DeleteOnTheFirstMeasureGroupRemovesThatOneOnly()
+        UI.Run(Sub()
+                   Dim f As FModeller = OpenModel()
+                   For Each name As String In {"Orders", "Returns", "Stock"}
+                       MGlobals.MyModel.MeasureGroups.Add(New CModel.MeasureGroup With {.ID = Guid.NewGuid, .MeasureGroupName = name})
+                   Next
+                   App.SelectNode(f, "Sales", "Measure Groups")
+                   CType(App.ActiveEditor(f), FMeasureGroups).DeleteToolStripMenuItem.PerformClick()
+                   Assert.Equal({"Returns", "Stock"}, MGlobals.MyModel.MeasureGroups.Select(Function(m) m.MeasureGroupName).ToArray())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SubjectAreaRenamedInItsTabStaysWhenTheListReloads()
+        UI.Run(Sub()
+                   Dim f As FModeller = OpenModel()
+                   MGlobals.MyModel.SubjectAreas.Add(New CModel.SubjectArea With {.ID = Guid.NewGuid, .SubjectAreaName = "Retail", .AnalysisArea = "Sales"})
+                   App.SelectNode(f, "Sales", "Subject Areas")
+                   App.SelectNode(f, "Sales", "Subject Areas", "Retail")
+                   Dim tab As FSubjectArea = CType(App.ActiveEditor(f), FSubjectArea)
+                   tab.txtName.Text = "Shops"
+                   tab.txtAnalysisArea.Text = "Stores"
+                   Dim folder As TreeNode = App.SelectNode(f, "Sales", "Subject Areas")
+                   Dim list As FSubjectAreas = CType(App.ActiveEditor(f), FSubjectAreas)
+                   Assert.Equal({"Shops", "Stores"}, {list.grdSubjectAreas.Item(FSubjectAreas.COL_SUBJECT_AREA, 0).Value, list.grdSubjectAreas.Item(FSubjectAreas.COL_ANALYSIS_AREAS, 0).Value})
+                   Assert.Equal({"Shops"}, Children(folder))
+                   Assert.Equal("Stores", MGlobals.MyModel.SubjectAreas.Single().AnalysisArea)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BusMatrixReloadKeepsAUsageNote()
+        UI.Run(Sub()
+                   Dim f As FModeller = OpenModel()
+                   Dim customer As New CModel.Dimension With {.ID = Guid.NewGuid, .DimensionName = "Customer"}
+                   MGlobals.MyModel.Dimensions.Add(customer)
+                   Dim mg As New CModel.MeasureGroup With {.ID = Guid.NewGuid, .MeasureGroupName = "Sales"}
+                   mg.DimensionUsages.Add(New CModel.DimensionUsage With {.DimensionID = customer.ID, .DimensionName = "Customer"})
+                   MGlobals.MyModel.MeasureGroups.Add(mg)
+                   App.SelectNode(f, "Sales", "Bus Matrix")
+                   Dim matrix As FMatrix = CType(App.ActiveEditor(f), FMatrix)
+                   matrix.grdMatrix.CurrentCell = matrix.grdMatrix(0, 0)
+                   matrix.txtNotes.Text = "By buyer"
+                   App.SelectNode(f, "Sales")
+                   App.SelectNode(f, "Sales", "Bus Matrix")
+                   Assert.Equal("By buyer", mg.DimensionUsages.Single().Notes)
+               End Sub)
+    End Sub
 End Class
