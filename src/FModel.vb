@@ -42,9 +42,13 @@ Public Class FModel
         txtNotes.Text = MGlobals.MyModel.Notes.ToString
 
         ' The value column is read-only by default; only name and description open for editing.
+        ' As .NET does when a cell of a read-only column is opened, the column is opened and its
+        ' other cells closed, which Mono does not do by itself.
+        grdModel.Columns(1).ReadOnly = False
         grdModel.Item(1, 0).ReadOnly = False
         grdModel.Item(1, 1).ReadOnly = False
         For i As Integer = 2 To 10
+            grdModel.Item(1, i).ReadOnly = True
             grdModel.Item(1, i).Style.BackColor = SystemColors.Control
         Next
 

@@ -33,7 +33,13 @@ Public Class ModelFileTests
                    App.NewModel(f, "Sales", IO.Path.Combine(App.NewFolder(), "Sales.kimball"))
                    App.SelectNode(f, "Sales")
                    Dim editor As FModel = CType(App.ActiveEditor(f), FModel)
-                   editor.grdModel.Item(1, 0).Value = "Retail"
+                   ' Typed as a key press does: the edit starts on the name, and not on the path.
+                   editor.grdModel.CurrentCell = editor.grdModel.Item(1, 2)
+                   Assert.False(editor.grdModel.BeginEdit(True))
+                   editor.grdModel.CurrentCell = editor.grdModel.Item(1, 0)
+                   Assert.True(editor.grdModel.BeginEdit(True))
+                   editor.grdModel.EditingControl.Text = "Retail"
+                   editor.grdModel.EndEdit()
                    editor.grdModel.Item(1, 1).Value = "Shop sales"
                    editor.txtNotes.Text = "Weekly loads"
                    Assert.Equal("Retail", f.treeExplorer.Nodes(0).Nodes(0).Text)
