@@ -151,7 +151,9 @@ Public Class Entity
 
     ''' <summary>
     ''' Saves the place and size of the measure group box and every dimension box, not only this
-    ''' one. Dimensions(i) must match DimensionUsages(i) of measure group iMeasure.
+    ''' one. Dimensions(i) must match DimensionUsages(i) of measure group iMeasure. Places are kept
+    ''' in the canvas's own coordinates, as the lines are drawn, so a scrolled diagram reloads them
+    ''' where they were left.
     ''' </summary>
     Private Sub StoreLocations()
         MyModel.ModelChanged = True
@@ -161,15 +163,15 @@ Public Class Entity
 
         D = FModeller.frmDiagram.iMeasure
 
-        MyModel.MeasureGroups.Item(D).MeasureGroupLocation.DiagramY = FModeller.frmDiagram.MeasureGroup.Top
-        MyModel.MeasureGroups.Item(D).MeasureGroupLocation.DiagramX = FModeller.frmDiagram.MeasureGroup.Left
+        MyModel.MeasureGroups.Item(D).MeasureGroupLocation.DiagramY = FModeller.frmDiagram.MeasureGroup.Top - FModeller.frmDiagram.DiagramCanvas.AutoScrollPosition.Y
+        MyModel.MeasureGroups.Item(D).MeasureGroupLocation.DiagramX = FModeller.frmDiagram.MeasureGroup.Left - FModeller.frmDiagram.DiagramCanvas.AutoScrollPosition.X
         MyModel.MeasureGroups.Item(D).MeasureGroupLocation.DiagramWidth = FModeller.frmDiagram.MeasureGroup.Width
         MyModel.MeasureGroups.Item(D).MeasureGroupLocation.DiagramHeight = FModeller.frmDiagram.MeasureGroup.Height
 
 
         For i = 0 To MyModel.MeasureGroups.Item(D).DimensionUsages.Count - 1
-            MyModel.MeasureGroups.Item(D).DimensionUsages.Item(i).DimensionLocation.DiagramY = FModeller.frmDiagram.Dimensions.Item(i).Top
-            MyModel.MeasureGroups.Item(D).DimensionUsages.Item(i).DimensionLocation.DiagramX = FModeller.frmDiagram.Dimensions.Item(i).Left
+            MyModel.MeasureGroups.Item(D).DimensionUsages.Item(i).DimensionLocation.DiagramY = FModeller.frmDiagram.Dimensions.Item(i).Top - FModeller.frmDiagram.DiagramCanvas.AutoScrollPosition.Y
+            MyModel.MeasureGroups.Item(D).DimensionUsages.Item(i).DimensionLocation.DiagramX = FModeller.frmDiagram.Dimensions.Item(i).Left - FModeller.frmDiagram.DiagramCanvas.AutoScrollPosition.X
             MyModel.MeasureGroups.Item(D).DimensionUsages.Item(i).DimensionLocation.DiagramWidth = FModeller.frmDiagram.Dimensions.Item(i).Width
             MyModel.MeasureGroups.Item(D).DimensionUsages.Item(i).DimensionLocation.DiagramHeight = FModeller.frmDiagram.Dimensions.Item(i).Height
         Next

@@ -67,6 +67,7 @@ Public Class FDimensions
         Next
 
         FModeller.UpdateDimensionNodes()
+        FModeller.UpdateDimensionUsages()
 
     End Sub
 
@@ -226,6 +227,7 @@ Public Class FDimensions
         Next
 
         FModeller.UpdateDimensionNodes()
+        FModeller.UpdateDimensionUsages()
 
     End Sub
 

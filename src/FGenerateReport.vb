@@ -72,8 +72,10 @@ Public Class FGenerateReport
                 For Each f As CModel.Fact In mg.Facts
                     AddText("Fact: " & f.Name)
                 Next
+                ' Named by the dimension's current name, found by ID as the diagram does.
                 For Each du As CModel.DimensionUsage In mg.DimensionUsages
-                    AddText("Dimension: " & du.DimensionName)
+                    Dim iDim As Integer = FindDimensionIndexFromID(MyModel.Dimensions, du.DimensionID.ToString)
+                    If iDim <> -1 Then AddText("Dimension: " & MyModel.Dimensions(iDim).DimensionName)
                 Next
             Next
             AddLine()

@@ -418,6 +418,16 @@ Partial Public Class FModeller
         End If
     End Sub
 
+    ''' <summary>
+    ''' After a dimension is deleted, rebuilds every measure group's usages from the bus matrix,
+    ''' loaded anew without the deleted dimension's column, whether or not its tab is open.
+    ''' </summary>
+    Sub UpdateDimensionUsages()
+        If frmMatrix Is Nothing OrElse frmMatrix.IsDisposed Then frmMatrix = New FMatrix With {.TopLevel = False}
+        frmMatrix.LoadFromModel()
+        frmMatrix.UpdateDimensionUsages()
+    End Sub
+
     Sub UpdateDatasourceNodes()
         Dim cnode As TreeNode = treeExplorer.Nodes(0).Nodes(0).Nodes(5)
         Do While cnode.Nodes.Count >= 1
@@ -487,6 +497,7 @@ Partial Public Class FModeller
                 Next
                 treeExplorer.SelectedNode = treeExplorer.SelectedNode.Parent
                 UpdateDimensionNodes()
+                UpdateDimensionUsages()
             Case 4
                 Dim mgid As String = treeExplorer.SelectedNode.Name
                 For x As Integer = 0 To MyModel.MeasureGroups.Count - 1

@@ -97,4 +97,55 @@ Public Class DiagramTests
                    Assert.All(oldLines, Sub(l) Assert.Null(l.Parent))
                End Sub)
     End Sub
+
+    Private Shared Sub Drag(ByVal box As Entity, ByVal dx As Integer, ByVal dy As Integer)
+        Raise.Event(box.Label1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Raise.Event(box.Label1, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5 + dx, 5 + dy, 0))
+        Raise.Event(box.Label1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5 + dx, 5 + dy, 0))
+    End Sub
+
+    <Fact>
+    Public Sub DeletedDimensionLeavesNoUsageAndTheDiagramDrags()
+        UI.Run(Sub()
+                   Dim f As FModeller = DiagramModel()
+                   App.SelectNode(f, "Sales", "Dimensions")
+                   Dim editor As FDimensions = CType(App.ActiveEditor(f), FDimensions)
+                   editor.grdDimensions.CurrentCell = editor.grdDimensions(1, 1)
+                   editor.btnDelete.PerformClick()
+                   Assert.Equal({"Customer"}, MGlobals.MyModel.MeasureGroups(0).DimensionUsages.Select(Function(u) u.DimensionName).ToArray())
+                   Assert.Empty(MGlobals.MyModel.MeasureGroups(1).DimensionUsages)
+                   App.SelectNode(f, "Sales", "Diagrams")
+                   App.SelectNode(f, "Sales", "Diagrams", "Orders")
+                   Dim box As Entity = f.frmDiagram.Dimensions.Single()
+                   Assert.Single(f.frmDiagram.ConnectorsExit)
+                   Drag(box, 40, 30)
+                   Assert.Equal(box.Top, MGlobals.MyModel.MeasureGroups(0).DimensionUsages(0).DimensionLocation.DiagramY)
+                   App.SelectNode(f, "Sales", "Bus Matrix")
+                   Dim matrix As FMatrix = CType(App.ActiveEditor(f), FMatrix)
+                   Assert.Equal({"Customer"}, matrix.grdMatrix.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.HeaderText).ToArray())
+                   Assert.Equal(True, matrix.grdMatrix(0, 0).Value)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BoxDraggedOnAScrolledDiagramReopensWhereItWasLeft()
+        UI.Run(Sub()
+                   Dim f As FModeller = DiagramModel()
+                   ' A box far down gives the canvas room to scroll.
+                   MGlobals.MyModel.MeasureGroups(0).DimensionUsages(0).DimensionLocation = New CModel.DiagramLocation With {.DiagramY = 1500, .DiagramWidth = 150, .DiagramHeight = 150}
+                   App.SelectNode(f, "Sales", "Diagrams")
+                   App.SelectNode(f, "Sales", "Diagrams", "Orders")
+                   Dim d As FDiagram = f.frmDiagram
+                   Dim groupAt As Drawing.Point = d.MeasureGroup.Location
+                   Dim boxAt As Drawing.Point = d.Dimensions(1).Location
+                   d.DiagramCanvas.AutoScrollPosition = New Drawing.Point(0, 60)
+                   Assert.Equal(-60, d.DiagramCanvas.AutoScrollPosition.Y)
+                   Drag(d.Dimensions(1), 40, 80)
+                   f.DocMgr.ActiveTabbedDocument.Close()
+                   App.SelectNode(f, "Sales", "Diagrams", "Returns")
+                   App.SelectNode(f, "Sales", "Diagrams", "Orders")
+                   Assert.Equal(groupAt, f.frmDiagram.MeasureGroup.Location)
+                   Assert.Equal(New Drawing.Point(boxAt.X + 40, boxAt.Y + 80), f.frmDiagram.Dimensions(1).Location)
+               End Sub)
+    End Sub
 End Class

@@ -38,6 +38,8 @@ Public Class ReportTests
         UI.Run(Sub()
                    App.Settings.ProjectPath = "/models"
                    Dim f As FModeller = ReportModel()
+                   App.SelectNode(f, "Sales", "Dimensions")
+                   CType(App.ActiveEditor(f), FDimensions).grdDimensions(1, 0).Value = "Client"
                    UI.Answer(Sub(d)
                                  Dim r As FGenerateReport = CType(d, FGenerateReport)
                                  suggested = r.txtOutput.Text
@@ -53,7 +55,7 @@ Public Class ReportTests
         Using doc As WordprocessingDocument = WordprocessingDocument.Open(path, False)
             text = String.Join("|", doc.MainDocumentPart.Document.Body.Elements(Of DocumentFormat.OpenXml.Wordprocessing.Paragraph)().Select(Function(p) p.InnerText))
         End Using
-        For Each expected As String In {"Model: Sales", "Retail (Shops)", "Orders", "Fact: Amount", "Dimension: Customer", "Attribute: City"}
+        For Each expected As String In {"Model: Sales", "Retail (Shops)", "Orders", "Fact: Amount", "Dimension: Client", "Attribute: City"}
             Assert.Contains(expected, text)
         Next
     End Sub
