@@ -135,6 +135,20 @@ Public Class FDimension
     End Sub
 
     ''' <summary>
+    ''' Mono raises CellValueChanged for a name typed into the new-row line before it adds the row,
+    ''' so the rebuild runs again once the row is added, when the row above the new-row line has no
+    ''' item in its Tag yet. Mono also raises UserAddedRow when the current cell only moves there.
+    ''' FMeasureGroup's grids do the same.
+    ''' </summary>
+    Friend Shared Function RowTyped(ByVal grid As DataGridView, ByVal e As DataGridViewRowEventArgs) As Boolean
+        Return e.Row.Index > 0 AndAlso grid.Rows(e.Row.Index - 1).Tag Is Nothing
+    End Function
+
+    Private Sub grd_UserAddedRow(ByVal sender As Object, ByVal e As DataGridViewRowEventArgs) Handles grdAttributes.UserAddedRow, grdColumns.UserAddedRow
+        If RowTyped(sender, e) Then grd_Changed(sender, e)
+    End Sub
+
+    ''' <summary>
     ''' Inserts a blank row above the grid's current row; the rebuild that follows names it "[New]".
     ''' FMeasureGroup's grids insert the same way.
     ''' </summary>
@@ -157,6 +171,9 @@ Public Class FDimension
 
     Private Sub grd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdAttributes.KeyDown, grdColumns.KeyDown
         If e.KeyCode = Keys.Insert Then InsertGridRow(sender, AddressOf UpdateDimension)
+        ' Mono's Delete key drops the selected rows after this, without UserDeletedRow, so the
+        ' rebuild is queued to run once they are gone.
+        If e.KeyCode = Keys.Delete Then BeginInvoke(New Action(AddressOf UpdateDimension))
     End Sub
 
     Private Sub InsertToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InsertToolStripMenuItem.Click

@@ -47,6 +47,9 @@ Public Class FDimensions
         Dim selectedIndexNo As Integer
 
         MyModel.ModelChanged = True
+        ' Under Mono a right-click starts editing the current cell; that edit ends here, so that
+        ' ending it later does not put a deleted row back into the model.
+        grdDimensions.EndEdit()
 
         Dim selectedCount As Integer = grdDimensions.SelectedRows.Count
 
@@ -92,6 +95,15 @@ Public Class FDimensions
         End If
     End Sub
 
+    ''' <summary>
+    ''' Mono raises CellValueChanged for a name typed into the new-row line before it adds the row,
+    ''' so the rebuild runs again once the row is added, when the row above the new-row line has no
+    ''' ID yet. Mono also raises UserAddedRow when the current cell only moves onto the new-row line.
+    ''' </summary>
+    Private Sub grdDimensions_UserAddedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles grdDimensions.UserAddedRow
+        If e.Row.Index > 0 AndAlso grdDimensions(COL_ID, e.Row.Index - 1).Value Is Nothing Then grdDimensions_CellValueChanged(sender, Nothing)
+    End Sub
+
     Private Sub grdDimensions_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grdDimensions.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             ' Only a right-click on a cell records the row. Clicks on headers or empty space leave
@@ -111,6 +123,10 @@ Public Class FDimensions
     Private Sub grd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdDimensions.KeyDown
         If e.KeyCode = Keys.Insert Then
             InsertRow()
+        ElseIf e.KeyCode = Keys.Delete Then
+            ' Mono's Delete key drops the selected rows without UserDeletingRow, so the model
+            ' entries are removed here, before it does.
+            grdDimensions_UserDeletingRow(sender, Nothing)
         End If
     End Sub
 
@@ -236,7 +252,8 @@ Public Class FDimensions
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        RowSelected = grdDimensions.SelectedRows(0).Index
+        ' The current row, which Mono gives for the new-row line too, unlike SelectedRows.
+        RowSelected = grdDimensions.CurrentRow.Index
         DeleteDimension()
     End Sub
 

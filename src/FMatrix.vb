@@ -221,6 +221,11 @@ Public Class FMatrix
         grdMatrix.Invalidate()
     End Sub
 
+    Private Sub grdMatrix_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdMatrix.CellContentClick
+        ' Mono raises no CurrentCellDirtyStateChanged for a check box, so the click ends the edit.
+        grdMatrix.EndEdit()
+    End Sub
+
     ''' <summary>
     ''' Committing at once makes a checkbox click raise CellValueChanged and CellEndEdit straight
     ''' away, not only when the user leaves the cell.

@@ -91,8 +91,14 @@ Public Class FMeasureGroup
         If bGridReady Then UpdateMeasureGroup()
     End Sub
 
+    Private Sub grd_UserAddedRow(ByVal sender As Object, ByVal e As DataGridViewRowEventArgs) Handles grdFacts.UserAddedRow, grdColumns.UserAddedRow
+        If FDimension.RowTyped(sender, e) Then grd_Changed(sender, e)
+    End Sub
+
     Private Sub grd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdFacts.KeyDown, grdColumns.KeyDown
         If e.KeyCode = Keys.Insert Then FDimension.InsertGridRow(sender, AddressOf UpdateMeasureGroup)
+        ' As in FDimension, the rebuild runs once the Delete key has dropped the rows.
+        If e.KeyCode = Keys.Delete Then BeginInvoke(New Action(AddressOf UpdateMeasureGroup))
     End Sub
 
     Private Sub InsertToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InsertToolStripMenuItem.Click

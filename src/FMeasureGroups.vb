@@ -17,6 +17,12 @@ Public Class FMeasureGroups
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
+        ' Mono's combo box cell blanks its value the first time a grid edits one, so that first
+        ' edit is made here, on a row that LoadFromModel fills or drops.
+        grdMeasureGroups.RowCount = 2
+        grdMeasureGroups.CurrentCell = grdMeasureGroups.Item(COL_TYPE, 0)
+        grdMeasureGroups.BeginEdit(False)
+        grdMeasureGroups.CancelEdit()
 
     End Sub
 #End Region
@@ -58,6 +64,9 @@ Public Class FMeasureGroups
         Dim iGrid As Integer
         Dim guidKeyValue As Guid
         Dim modelRow As Integer
+        ' Under Mono a right-click starts editing the current cell; that edit ends here, so that
+        ' ending it later does not put a deleted row back into the model.
+        grdMeasureGroups.EndEdit()
         Dim i As Integer = grdMeasureGroups.SelectedRows.Count
         For Each Row As DataGridViewRow In grdMeasureGroups.SelectedRows
             If Row.Index <> grdMeasureGroups.RowCount - 1 Then
@@ -95,6 +104,15 @@ Public Class FMeasureGroups
         End If
     End Sub
 
+    ''' <summary>
+    ''' Mono raises CellValueChanged for a name typed into the new-row line before it adds the row,
+    ''' so the rebuild runs again once the row is added, when the row above the new-row line has no
+    ''' ID yet. Mono also raises UserAddedRow when the current cell only moves onto the new-row line.
+    ''' </summary>
+    Private Sub grdMeasureGroups_UserAddedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles grdMeasureGroups.UserAddedRow
+        If e.Row.Index > 0 AndAlso grdMeasureGroups.Item(COL_ID, e.Row.Index - 1).Value Is Nothing Then grdMeasureGroups_CellValueChanged(sender, Nothing)
+    End Sub
+
     Private Sub grdMeasureGroups_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grdMeasureGroups.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Dim hti As DataGridView.HitTestInfo = sender.HitTest(e.X, e.Y)
@@ -112,6 +130,10 @@ Public Class FMeasureGroups
     Private Sub grd_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdMeasureGroups.KeyDown
         If e.KeyCode = Keys.Insert Then
             InsertRow()
+        ElseIf e.KeyCode = Keys.Delete Then
+            ' Mono's Delete key drops the selected rows without UserDeletingRow, so the model
+            ' entries are removed here, before it does.
+            grd_UserDeletingRow(sender, Nothing)
         End If
     End Sub
     Public Sub InsertRow()
@@ -203,7 +225,8 @@ Public Class FMeasureGroups
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        RowSelected = grdMeasureGroups.SelectedRows(0).Index
+        ' The current row, which Mono gives for the new-row line too, unlike SelectedRows.
+        RowSelected = grdMeasureGroups.CurrentRow.Index
         DeleteMeasureGroup()
     End Sub
     Private Sub grdDimensions_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles grdMeasureGroups.DragEnter

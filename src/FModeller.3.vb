@@ -435,6 +435,12 @@ Partial Public Class FModeller
 
         tssStatus.Text = "Closing.."
 
+        ' The tabs close while the model and the explorer are still there: under Mono, closing a
+        ' grid whose current cell is on the new-row line raises UserDeletedRow, whose handlers use
+        ' both.
+        For Each wn In DocMgr.GetDockControls(DockSituation.Document)
+            wn.Close()
+        Next
 
         MyModel = Nothing
 
@@ -450,10 +456,6 @@ Partial Public Class FModeller
         ' just above.
         RootNode = AddTreeViewNode(treeExplorer.Nodes, "Models", 0, "", "")
         treeExplorer.SelectedNode = treeExplorer.Nodes(0)
-
-        For Each wn In DocMgr.GetDockControls(DockSituation.Document)
-            wn.Close()
-        Next
 
         If bRegistered Then
             Text = ApplicationName

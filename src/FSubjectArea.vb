@@ -56,6 +56,11 @@ Public Class FSubjectArea
         If grdMeasureGroups.IsCurrentCellDirty Then grdMeasureGroups.CommitEdit(DataGridViewDataErrorContexts.Commit)
     End Sub
 
+    Private Sub grdMeasureGroups_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdMeasureGroups.CellContentClick
+        ' Mono raises no CurrentCellDirtyStateChanged for a check box, so the click ends the edit.
+        grdMeasureGroups.EndEdit()
+    End Sub
+
     Private Sub grdMeasureGroups_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdMeasureGroups.CellValueChanged
         If Not bGridReady Then Exit Sub
         Dim sa As CModel.SubjectArea = CurrentSubjectArea()

@@ -61,6 +61,9 @@ Public Class FSubjectAreas
         ' otherwise it keeps its last value, starting at 0.
         If RowSelected < grdSubjectAreas.RowCount - 1 Then
             MyModel.ModelChanged = True
+            ' Under Mono a right-click starts editing the current cell; that edit ends here, so that
+            ' ending it later does not put the deleted row back into the model.
+            grdSubjectAreas.EndEdit()
             ' The ID cell holds the Guid, and only the first model entry with that ID is removed.
             subjectAreaID = grdSubjectAreas.Item(0, RowSelected).Value
             For i = 0 To MyModel.SubjectAreas.Count - 1
@@ -100,6 +103,15 @@ Public Class FSubjectAreas
     End Sub
 
 
+    ''' <summary>
+    ''' Mono raises CellValueChanged for a name typed into the new-row line before it adds the row,
+    ''' so the rebuild runs again once the row is added, when the row above the new-row line has no
+    ''' ID yet. Mono also raises UserAddedRow when the current cell only moves onto the new-row line.
+    ''' </summary>
+    Private Sub grd_UserAddedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles grdSubjectAreas.UserAddedRow
+        If e.Row.Index > 0 AndAlso grdSubjectAreas.Item(COL_ID, e.Row.Index - 1).Value Is Nothing Then grd_CellValueChanged(sender, Nothing)
+    End Sub
+
     Private Sub grd_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grdSubjectAreas.MouseDown
         Dim hti As DataGridView.HitTestInfo
         If e.Button = Windows.Forms.MouseButtons.Right Then
@@ -118,6 +130,10 @@ Public Class FSubjectAreas
     Private Sub grd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdSubjectAreas.KeyDown
         If e.KeyCode = Keys.Insert Then
             InsertRow()
+        ElseIf e.KeyCode = Keys.Delete Then
+            ' Mono's Delete key drops the selected rows without UserDeletingRow, so the model
+            ' entries are removed here, before it does.
+            grd_UserDeletingRow(sender, Nothing)
         End If
     End Sub
 

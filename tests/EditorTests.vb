@@ -245,4 +245,141 @@ Public Class EditorTests
                    Assert.Equal("By buyer", mg.DimensionUsages.Single().Notes)
                End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Types a value into a grid cell as a key press does: the edit starts, the text changes, the
+    ''' edit ends.
+    ''' </summary>
+    Private Shared Sub TypeInto(ByVal grid As DataGridView, ByVal column As Integer, ByVal row As Integer, ByVal text As String)
+        grid.CurrentCell = grid(column, row)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = text
+        grid.NotifyCurrentCellDirty(True)
+        grid.EndEdit()
+    End Sub
+
+    Private Shared Function ModelWithCustomer() As FModeller
+        Dim f As FModeller = OpenModel()
+        MGlobals.MyModel.Dimensions.Add(New CModel.Dimension With {.ID = Guid.NewGuid, .DimensionName = "Customer"})
+        MGlobals.MyModel.Dimensions(0).Attributes.Add(New CModel.Attribute With {.ID = Guid.NewGuid, .Name = "City"})
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub CloseWithTheCurrentCellOnTheNewRowLineKeepsTheProgram()
+        UI.Run(Sub()
+                   Dim f As FModeller = ModelWithCustomer()
+                   App.SelectNode(f, "Sales", "Dimensions")
+                   Dim grid As DataGridView = CType(App.ActiveEditor(f), FDimensions).grdDimensions
+                   grid.CurrentCell = grid(1, grid.RowCount - 1)
+                   UI.Answer(Sub(d) UI.Click(d, "No"))
+                   f.CloseMenuItem.PerformClick()
+                   Assert.Null(MGlobals.MyModel)
+                   Assert.Empty(f.treeExplorer.Nodes(0).Nodes)
+                   Assert.Empty(App.Documents(f))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MinusWithOnlyTheNewRowLineDoesNothing()
+        UI.Run(Sub()
+                   Dim f As FModeller = ModelWithCustomer()
+                   MGlobals.MyModel.MeasureGroups.Add(New CModel.MeasureGroup With {.ID = Guid.NewGuid, .MeasureGroupName = "Orders"})
+                   App.SelectNode(f, "Sales", "Dimensions")
+                   Dim dims As FDimensions = CType(App.ActiveEditor(f), FDimensions)
+                   dims.grdDimensions.CurrentCell = dims.grdDimensions(1, 1)
+                   dims.btnDelete.PerformClick()
+                   App.SelectNode(f, "Sales", "Measure Groups")
+                   Dim groups As FMeasureGroups = CType(App.ActiveEditor(f), FMeasureGroups)
+                   groups.grdMeasureGroups.CurrentCell = groups.grdMeasureGroups(1, 1)
+                   groups.btnDelete.PerformClick()
+                   Assert.Single(MGlobals.MyModel.Dimensions)
+                   Assert.Single(MGlobals.MyModel.MeasureGroups)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NameTypedIntoTheNewRowLineReachesModelAndTree()
+        UI.Run(Sub()
+                   Dim f As FModeller = ModelWithCustomer()
+                   Dim folder As TreeNode = App.SelectNode(f, "Sales", "Dimensions")
+                   Dim grid As DataGridView = CType(App.ActiveEditor(f), FDimensions).grdDimensions
+                   TypeInto(grid, 1, 1, "Supplier")
+                   Assert.Equal({"Customer", "Supplier"}, Children(folder))
+                   App.SelectNode(f, "Sales", "Dimensions", "Customer")
+                   Dim tab As FDimension = CType(App.ActiveEditor(f), FDimension)
+                   TypeInto(tab.grdAttributes, FDimension.COL_NAME, 1, "Region")
+                   Assert.Equal({"City", "Region"}, MGlobals.MyModel.Dimensions(0).Attributes.Select(Function(a) a.Name).ToArray())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteKeyRemovesTheItemFromGridModelAndExplorer()
+        UI.Run(Sub()
+                   Dim f As FModeller = ModelWithCustomer()
+                   MGlobals.MyModel.Dimensions.Add(New CModel.Dimension With {.ID = Guid.NewGuid, .DimensionName = "Date"})
+                   Dim folder As TreeNode = App.SelectNode(f, "Sales", "Dimensions")
+                   Dim grid As DataGridView = CType(App.ActiveEditor(f), FDimensions).grdDimensions
+                   grid.CurrentCell = grid(1, 1)
+                   Raise.KeyDown(grid, Keys.Delete)
+                   Assert.Equal({"Customer"}, Children(folder))
+                   Assert.Equal(2, grid.RowCount)
+                   App.SelectNode(f, "Sales", "Dimensions", "Customer")
+                   Dim tab As FDimension = CType(App.ActiveEditor(f), FDimension)
+                   tab.grdAttributes.CurrentCell = tab.grdAttributes(FDimension.COL_NAME, 0)
+                   Raise.KeyDown(tab.grdAttributes, Keys.Delete)
+                   Application.DoEvents()
+                   Assert.Empty(MGlobals.MyModel.Dimensions.Single().Attributes)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RightClickDeleteOnTheCurrentCellRemovesForGood()
+        UI.Run(Sub()
+                   Dim f As FModeller = ModelWithCustomer()
+                   App.SelectNode(f, "Sales", "Dimensions")
+                   Dim editor As FDimensions = CType(App.ActiveEditor(f), FDimensions)
+                   ' Under Mono the right-click starts editing the current cell.
+                   editor.grdDimensions.CurrentCell = editor.grdDimensions(1, 0)
+                   editor.grdDimensions.BeginEdit(True)
+                   editor.DeleteToolStripMenuItem.PerformClick()
+                   editor.grdDimensions.EndEdit()
+                   Assert.Empty(MGlobals.MyModel.Dimensions)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TickReachesTheModelOnTheClick()
+        UI.Run(Sub()
+                   Dim f As FModeller = ModelWithCustomer()
+                   MGlobals.MyModel.MeasureGroups.Add(New CModel.MeasureGroup With {.ID = Guid.NewGuid, .MeasureGroupName = "Orders"})
+                   MGlobals.MyModel.SubjectAreas.Add(New CModel.SubjectArea With {.ID = Guid.NewGuid, .SubjectAreaName = "Retail"})
+                   App.SelectNode(f, "Sales", "Bus Matrix")
+                   Dim matrix As FMatrix = CType(App.ActiveEditor(f), FMatrix)
+                   matrix.grdMatrix.CurrentCell = matrix.grdMatrix(0, 0)
+                   Raise.Event(matrix.grdMatrix, "OnCellContentClick", New DataGridViewCellEventArgs(0, 0))
+                   Assert.Single(MGlobals.MyModel.MeasureGroups(0).DimensionUsages)
+                   App.SelectNode(f, "Sales", "Subject Areas")
+                   App.SelectNode(f, "Sales", "Subject Areas", "Retail")
+                   Dim tab As FSubjectArea = CType(App.ActiveEditor(f), FSubjectArea)
+                   tab.grdMeasureGroups.CurrentCell = tab.grdMeasureGroups(0, 0)
+                   Raise.Event(tab.grdMeasureGroups, "OnCellContentClick", New DataGridViewCellEventArgs(0, 0))
+                   Assert.Single(MGlobals.MyModel.SubjectAreas(0).MeasureGroupUsages)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MeasureGroupTypeChosenInItsComboReachesTheModel()
+        UI.Run(Sub()
+                   Dim f As FModeller = OpenModel()
+                   MGlobals.MyModel.MeasureGroups.Add(New CModel.MeasureGroup With {.ID = Guid.NewGuid, .MeasureGroupName = "Orders"})
+                   App.SelectNode(f, "Sales", "Measure Groups")
+                   Dim grid As DataGridView = CType(App.ActiveEditor(f), FMeasureGroups).grdMeasureGroups
+                   grid.CurrentCell = grid(2, 0)
+                   grid.BeginEdit(True)
+                   CType(grid.EditingControl, ComboBox).SelectedItem = "Aggregate"
+                   grid.EndEdit()
+                   Assert.Equal("Aggregate", MGlobals.MyModel.MeasureGroups(0).MeasureGroupType)
+               End Sub)
+    End Sub
 End Class
