@@ -72,4 +72,14 @@ Public Class StartTests
                    Assert.Equal(New Drawing.Rectangle(40, 30, 700, 500), again.Bounds)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub CompiledHelpFileLiesBesideTheProgram()
+        Dim folder As String = IO.Path.GetDirectoryName(New Uri(GetType(FModeller).Assembly.CodeBase).LocalPath)
+        Dim start(3) As Byte
+        Using help As IO.FileStream = IO.File.OpenRead(IO.Path.Combine(folder, "help", "DModeller.chm"))
+            help.Read(start, 0, 4)
+        End Using
+        Assert.Equal("ITSF", Text.Encoding.ASCII.GetString(start))
+    End Sub
 End Class
