@@ -63,9 +63,7 @@ Public Class DiagramTests
                    Dim box As Entity = d.Dimensions(1)
                    Dim before As Drawing.Point = box.Location
                    MGlobals.MyModel.ModelChanged = False
-                   Raise.Event(box.Label1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-                   Raise.Event(box.Label1, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 45, 35, 0))
-                   Raise.Event(box.Label1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 45, 35, 0))
+                   Drag(box, 40, 30)
                    Assert.Equal(New Drawing.Point(before.X + 40, before.Y + 30), box.Location)
                    Assert.Equal(Centre(box), d.ConnectorsExit(1).EndPoint)
                    Dim usage As CModel.DimensionUsage = MGlobals.MyModel.MeasureGroups(0).DimensionUsages(1)
