@@ -164,9 +164,6 @@ Public Class FMatrix
 
     Private Sub grdMatrix_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdMatrix.CellEndEdit
         UpdateDimensionUsagesforMeasureGroup(e.RowIndex)
-        If bLoading = True Then
-            bLoading = False
-        End If
     End Sub
     Private Function FindDimUFromColumn(ByVal row As Integer, ByVal col As Integer) As Integer
         For i = 0 To MyModel.MeasureGroups(row).DimensionUsages.Count - 1
