@@ -220,12 +220,41 @@ Partial Public Class FModeller
     End Sub
 
     Private Sub CopyToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CopyToolStripMenuItem.Click
-
+        Dim ctlFocused As Control = FocusedControl()
+        If TypeOf ctlFocused Is TextBoxBase Then
+            CType(ctlFocused, TextBoxBase).Copy()
+        ElseIf TypeOf ctlFocused Is DataGridView Then
+            ' The lists disable the grid's own copy; the menu's Copy still copies their cells
+            Dim grdFocused As DataGridView = CType(ctlFocused, DataGridView)
+            Dim eCopyMode As DataGridViewClipboardCopyMode = grdFocused.ClipboardCopyMode
+            If eCopyMode = DataGridViewClipboardCopyMode.Disable Then grdFocused.ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableWithoutHeaderText
+            Dim oCells As DataObject = grdFocused.GetClipboardContent()
+            grdFocused.ClipboardCopyMode = eCopyMode
+            If Not oCells Is Nothing Then Clipboard.SetDataObject(oCells)
+        End If
     End Sub
 
     Private Sub PasteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PasteToolStripMenuItem.Click
-
+        Dim ctlFocused As Control = FocusedControl()
+        If TypeOf ctlFocused Is RichTextBox Then
+            ' The text alone: Mono pastes a rich text box's own copy as RTF, which ends in a new line
+            CType(ctlFocused, RichTextBox).Paste(DataFormats.GetFormat(DataFormats.Text))
+        ElseIf TypeOf ctlFocused Is TextBoxBase Then
+            CType(ctlFocused, TextBoxBase).Paste()
+        End If
     End Sub
+
+    ''' <summary>
+    ''' The control that has the focus, followed down from the main window through the forms
+    ''' that the document tabs hold
+    ''' </summary>
+    Private Function FocusedControl() As Control
+        Dim ctlFocused As Control = Me.ActiveControl
+        Do While TypeOf ctlFocused Is ContainerControl AndAlso Not CType(ctlFocused, ContainerControl).ActiveControl Is Nothing
+            ctlFocused = CType(ctlFocused, ContainerControl).ActiveControl
+        Loop
+        Return ctlFocused
+    End Function
 
 #End Region
 

@@ -382,4 +382,29 @@ Public Class EditorTests
                    Assert.Equal("Aggregate", MGlobals.MyModel.MeasureGroups(0).MeasureGroupType)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub EditCopyAndPasteWorkOnTheFocusedNotesAndList()
+        UI.Run(Sub()
+                   Dim f As FModeller = ModelWithCustomer()
+                   MGlobals.MyModel.Dimensions.Add(New CModel.Dimension With {.ID = Guid.NewGuid, .DimensionName = "Product"})
+                   App.SelectNode(f, "Sales")
+                   Dim notes As RichTextBox = CType(App.ActiveEditor(f), FModel).txtNotes
+                   notes.Text = "Sales model"
+                   notes.Focus()
+                   notes.Select(0, 5)
+                   f.CopyToolStripMenuItem.PerformClick()
+                   notes.Select(notes.TextLength, 0)
+                   f.PasteToolStripMenuItem.PerformClick()
+                   Assert.Equal("Sales modelSales", notes.Text)
+                   App.SelectNode(f, "Sales", "Dimensions")
+                   Dim grid As DataGridView = CType(App.ActiveEditor(f), FDimensions).grdDimensions
+                   grid.Focus()
+                   grid.Rows(0).Selected = True
+                   grid.Rows(1).Selected = True
+                   f.CopyToolStripMenuItem.PerformClick()
+                   Assert.Contains("Customer", Clipboard.GetText())
+                   Assert.Contains("Product", Clipboard.GetText())
+               End Sub)
+    End Sub
 End Class
