@@ -622,6 +622,7 @@ Public Class FDatasource
                         cboServers.Text = EditConn.ServerInstance
                         cboDatabases.Text = EditConn.DatabaseName
                         rdoWinAuth.Checked = EditConn.IntegratedSecurity
+                        rdoSQLServerAuth.Checked = Not EditConn.IntegratedSecurity
                         txtUsername.Text = EditConn.UserName
                         txtPassword.Text = EditConn.Password
                     Case 3 'Oracle 

@@ -4,8 +4,8 @@ Public Class FModel
     Dim bGridReady As Boolean = False
 
     Sub LoadFromModel()
-        ' Filling cells raises CellValueChanged; the flag stops those writes from being copied
-        ' back into the model and marking it changed.
+        ' Filling cells raises CellValueChanged, and filling the notes TextChanged; the flag stops
+        ' those writes from being copied back into the model and marking it changed.
         bGridReady = False
         ' The change handler reads row 0 as name and row 1 as description, so row order is fixed.
         grdModel.RowCount = 11
@@ -66,7 +66,9 @@ Public Class FModel
         End If
     End Sub
     Private Sub txtNotes_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNotes.TextChanged
-        MGlobals.MyModel.Notes = txtNotes.Text
-        MGlobals.MyModel.ModelChanged = True
+        If bGridReady Then
+            MGlobals.MyModel.Notes = txtNotes.Text
+            MGlobals.MyModel.ModelChanged = True
+        End If
     End Sub
 End Class

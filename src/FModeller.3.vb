@@ -373,9 +373,19 @@ Partial Public Class FModeller
         Else
 
             MsgBox("Model " & sFilename & " cannot be found.", MsgBoxStyle.Exclamation, "Invalid Path")
-            ' Only the first recent slot is cleared, even if the missing file was picked from a
-            ' lower slot.
-            My.MySettings.Default.LastModelPath1 = ""
+            ' The recent slot that holds the missing path is cleared.
+            Select Case sFilename
+                Case My.Settings.LastModelPath1
+                    My.MySettings.Default.LastModelPath1 = ""
+                Case My.Settings.LastModelPath2
+                    My.Settings.LastModelPath2 = ""
+                Case My.Settings.LastModelPath3
+                    My.Settings.LastModelPath3 = ""
+                Case My.Settings.LastModelPath4
+                    My.Settings.LastModelPath4 = ""
+                Case My.Settings.LastModelPath5
+                    My.Settings.LastModelPath5 = ""
+            End Select
             CloseModel()
 
 

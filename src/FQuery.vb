@@ -79,11 +79,8 @@ Public Class FQuery
             Exit Sub
         End If
 
-        ' -1 means not yet resolved. Once found, the index is kept and reused for every later run
-        ' from this window.
-        If ConnectionIndex = -1 Then
-            ConnectionIndex = FModeller.GetDatabaseConnectionIndexFromDatabaseConnections(tsbDatasource.Text)
-        End If
+        ' Resolved from the box for each run, so that the data source chosen last is the one queried.
+        ConnectionIndex = FModeller.GetDatabaseConnectionIndexFromDatabaseConnections(tsbDatasource.Text)
 
         If ConnectionIndex = -1 Then
             Beep()

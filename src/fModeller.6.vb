@@ -267,10 +267,12 @@ Partial Public Class FModeller
             If MyModel.DatasourceConnections(i).ConnectionName = txt Then
 
                 MyModel.DatasourceConnections(i).AutoConnect = AutoConnectToolStripMenuItem.Checked
-                ' Assumes data source i is child i of the first database tree node, so both lists
-                ' must stay in the same order.
-                treeDatabase.SelectedNode = treeDatabase.Nodes(0).Nodes(i)
-                OpenDBConnection(GetDatabaseConnectionNodeFromTree(MyModel.DatasourceConnections(i).ConnectionName))
+                ' Ticking connects; assumes data source i is child i of the first database tree node,
+                ' so both lists must stay in the same order.
+                If AutoConnectToolStripMenuItem.Checked Then
+                    treeDatabase.SelectedNode = treeDatabase.Nodes(0).Nodes(i)
+                    OpenDBConnection(GetDatabaseConnectionNodeFromTree(MyModel.DatasourceConnections(i).ConnectionName))
+                End If
 
                 Exit For
             End If

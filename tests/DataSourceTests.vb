@@ -130,6 +130,21 @@ Public Class DataSourceTests
     End Sub
 
     <Fact>
+    Public Sub UntickingAutoConnectLeavesTheOneConnection()
+        UI.Run(Sub()
+                   Dim f As FModeller = Db.ModelWithShop()
+                   App.SelectNode(f, "Sales", "Datasources")
+                   Dim node As TreeNode = App.SelectNode(f, "Sales", "Datasources", "Shop")
+                   Raise.Event(f.treeExplorer, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Right, 1, 0, 0))
+                   f.AutoConnectToolStripMenuItem.PerformClick()
+                   f.AutoConnectToolStripMenuItem.PerformClick()
+                   Assert.False(MGlobals.MyModel.DatasourceConnections(0).AutoConnect)
+                   Assert.Single(MGlobals.DatabaseConnections)
+                   Assert.Equal({"Tables", "Views"}, Texts(f.treeDatabase.Nodes(0).Nodes(0).Nodes))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ConnectAddsTablesAndViewsAndDisconnectResets()
         UI.Run(Sub()
                    Dim f As FModeller = Db.ModelWithShop()
@@ -171,7 +186,8 @@ Public Class DataSourceTests
     ''' Saves a source through the data source dialog, edits it and presses OK unchanged: the stored
     ''' connection comes back the same.
     ''' </summary>
-    Private Shared Sub EditUnchangedKeeps(ByVal fill As Action(Of FDatasource))
+    Private Shared Function EditUnchangedKeeps(ByVal fill As Action(Of FDatasource)) As FDatasource
+        Dim editor As FDatasource = Nothing
         UI.Run(Sub()
                    Dim f As FModeller = App.Restart()
                    App.NewModel(f, "Sales", IO.Path.Combine(App.NewFolder(), "Sales.kimball"))
@@ -183,18 +199,22 @@ Public Class DataSourceTests
                    Dim saved As CModel.DatasourceConnection = MGlobals.MyModel.DatasourceConnections.Single()
                    App.SelectNode(f, "Sales", "Datasources")
                    App.SelectNode(f, "Sales", "Datasources", saved.ConnectionName)
-                   UI.Answer(Sub(d) CType(d, FDatasource).btnOK.PerformClick())
+                   UI.Answer(Sub(d)
+                                 editor = CType(d, FDatasource)
+                                 editor.btnOK.PerformClick()
+                             End Sub)
                    f.EditExplorerTreeMenuItem.PerformClick()
                    Dim edited As CModel.DatasourceConnection = MGlobals.MyModel.DatasourceConnections.Single()
                    Assert.Equal(saved.ConnectionString, edited.ConnectionString)
                    Assert.Equal(saved.DatabaseName, edited.DatabaseName)
                    Assert.Equal(saved.OracleTNS, edited.OracleTNS)
                End Sub)
-    End Sub
+        Return editor
+    End Function
 
     <Fact>
-    Public Sub EditedSqlServerSourceKeepsItsDatabase()
-        EditUnchangedKeeps(Sub(ds)
+    Public Sub EditedSqlServerSourceKeepsItsDatabaseAndSqlLogin()
+        Dim editor As FDatasource = EditUnchangedKeeps(Sub(ds)
                                ds.cboDataSourceType.SelectedIndex = 2
                                ds.cboServers.Text = "dbhost,14333"
                                ds.cboDatabases.Text = "Shop"
@@ -202,6 +222,8 @@ Public Class DataSourceTests
                                ds.txtUsername.Text = "etl"
                                ds.txtPassword.Text = "secret"
                            End Sub)
+        Assert.True(editor.rdoSQLServerAuth.Checked)
+        Assert.False(editor.txtUsername.ReadOnly)
     End Sub
 
     <Fact>

@@ -6,15 +6,15 @@ Imports DModeller
 ''' source dialog answered as a user fills it in.
 ''' </summary>
 Friend Module Db
-    Public Function ShopDatabase() As String
+    Public Function ShopDatabase(Optional ByVal table As String = "Customer") As String
         Dim path As String = IO.Path.Combine(App.NewFolder(), "shop.db")
         Using c As New OdbcConnection("Driver=SQLite3;Database=" & path)
             c.Open()
-            Using create As New OdbcCommand("CREATE TABLE Customer (CustomerID INTEGER PRIMARY KEY, Name TEXT, City TEXT)", c)
+            Using create As New OdbcCommand("CREATE TABLE " & table & " (CustomerID INTEGER PRIMARY KEY, Name TEXT, City TEXT)", c)
                 create.ExecuteNonQuery()
             End Using
             For Each row As String() In {New String() {"Ann", "Oslo"}, New String() {"Bob", "Bergen"}, New String() {"Cid", "Oslo"}}
-                Using insert As New OdbcCommand("INSERT INTO Customer (Name, City) VALUES (?, ?)", c)
+                Using insert As New OdbcCommand("INSERT INTO " & table & " (Name, City) VALUES (?, ?)", c)
                     insert.Parameters.AddWithValue("Name", row(0))
                     insert.Parameters.AddWithValue("City", row(1))
                     insert.ExecuteNonQuery()
@@ -50,8 +50,8 @@ Friend Module Db
         Return f
     End Function
 
-    Public Function Connect(ByVal f As FModeller) As TreeNode
-        Dim node As TreeNode = f.treeDatabase.Nodes(0).Nodes(0)
+    Public Function Connect(ByVal f As FModeller, Optional ByVal index As Integer = 0) As TreeNode
+        Dim node As TreeNode = f.treeDatabase.Nodes(0).Nodes(index)
         Raise.Event(f.treeDatabase, "OnNodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 2, 0, 0))
         Return node
     End Function

@@ -112,9 +112,9 @@ Public Class ModelFileTests
         Assert.Empty(UI.Unanswered)
     End Sub
 
-    Private Shared Function OldModelFile(ByVal format As String) As String
+    Private Shared Function OldModelFile(ByVal format As String, Optional ByVal notes As String = "") As String
         Dim path As String = IO.Path.Combine(App.NewFolder(), "Old.kimball")
-        File.WriteAllText(path, "<?xml version=""1.0"" encoding=""utf-8""?><CModel><Name>Old</Name><Version>3</Version><ModelFormat>" & format & "</ModelFormat><Notes /></CModel>")
+        File.WriteAllText(path, "<?xml version=""1.0"" encoding=""utf-8""?><CModel><Name>Old</Name><Version>3</Version><ModelFormat>" & format & "</ModelFormat><Notes>" & notes & "</Notes></CModel>")
         Return path
     End Function
 
@@ -163,6 +163,38 @@ Public Class ModelFileTests
                    Assert.Equal("", App.Settings.LastModelPath1)
                End Sub)
         Assert.Equal("Invalid Path", message)
+    End Sub
+
+    <Fact>
+    Public Sub MissingLowerRecentModelClearsItsOwnSlot()
+        Dim path As String = OldModelFile("0.92")
+        Dim gone As String = IO.Path.Combine(App.NewFolder(), "Gone.kimball")
+        UI.Run(Sub()
+                   App.Settings.LastModelPath1 = path
+                   App.Settings.LastModelPath2 = ""
+                   App.Settings.LastModelPath3 = gone
+                   Dim f As FModeller = App.Restart()
+                   UI.Answer(UI.Ok())
+                   f.mnuRecentModels.DropDownItems(1).PerformClick()
+                   Assert.Equal(path, App.Settings.LastModelPath1)
+                   Assert.Equal("", App.Settings.LastModelPath3)
+                   f.mnuRecentModels.DropDownItems(0).PerformClick()
+                   Assert.Equal("Old", MGlobals.MyModel.Name)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenedModelWithNotesClosesWithoutAsking()
+        Dim path As String = OldModelFile("0.92", "Shops only")
+        UI.Run(Sub()
+                   Dim f As FModeller = App.Restart()
+                   UI.Answer(UI.ChooseFile(path))
+                   f.tsbOpen.PerformClick()
+                   Assert.Equal("Shops only", CType(App.ActiveEditor(f), FModel).txtNotes.Text)
+                   f.CloseMenuItem.PerformClick()
+                   Assert.Null(MGlobals.MyModel)
+               End Sub)
+        Assert.Empty(UI.Unanswered)
     End Sub
 
     <Fact>

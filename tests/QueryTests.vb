@@ -115,4 +115,25 @@ Public Class QueryTests
                End Sub)
         Assert.Equal("SELECT * FROM Customer", IO.File.ReadAllText(path))
     End Sub
+
+    <Fact>
+    Public Sub ExecuteRunsOnTheDataSourceChosenLast()
+        UI.Run(Sub()
+                   Dim f As FModeller = Nothing
+                   Dim q As FQuery = NewQuery(f)
+                   UI.Answer(Db.OdbcSource("Stock", Db.ShopDatabase("warehouse")))
+                   f.tsbNewConnection.PerformClick()
+                   Db.Connect(f, 1)
+                   q.tsbQueryDBRefresh.PerformClick()
+                   q.txtQuery.Text = "SELECT Name FROM Customer"
+                   q.tsbExecute.PerformClick()
+                   WaitForQuery(q)
+                   q.tsbDatasource.SelectedItem = "Stock"
+                   q.txtQuery.Text = "SELECT Name FROM warehouse"
+                   q.tsbExecute.PerformClick()
+                   WaitForQuery(q)
+                   Assert.Equal(2, q.tabQueryResults.TabPages.Count)
+                   Assert.DoesNotContain(Messages(q), Function(m) m.Contains("no such table"))
+               End Sub)
+    End Sub
 End Class
