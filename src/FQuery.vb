@@ -172,12 +172,7 @@ Public Class FQuery
         If e.Data.GetDataPresent("System.Windows.Forms.TreeNode", True) Then
             e.Effect = DragDropEffects.Copy
         Else
-            Dim s1 As String
-            Dim s2 As String
-            s1 = Mid(txtQuery.Text, 1, TextBoxCursorPos(txtQuery, e.X, e.Y))
-            s2 = Mid(txtQuery.Text, TextBoxCursorPos(txtQuery, e.X, e.Y) + 1)
-            txtQuery.Text = s1 & "Schmiggle" & s2
-            e.Effect = DragDropEffects.None    ' All others, no drop.
+            e.Effect = DragDropEffects.None    ' All others, no drop, and the query is left as it is.
         End If
     End Sub
 
@@ -186,12 +181,7 @@ ByVal e As System.Windows.Forms.DragEventArgs) Handles txtQuery.DragEnter
         If e.Data.GetDataPresent("System.Windows.Forms.TreeNode", True) Then
             e.Effect = DragDropEffects.Copy
         Else
-            Dim s1 As String
-            Dim s2 As String
-            s1 = Mid(txtQuery.Text, 1, TextBoxCursorPos(txtQuery, e.X, e.Y))
-            s2 = Mid(txtQuery.Text, TextBoxCursorPos(txtQuery, e.X, e.Y) + 1)
-            txtQuery.Text = s1 & "Schmiggle" & s2
-            e.Effect = DragDropEffects.None    ' All others, no drop.
+            e.Effect = DragDropEffects.None    ' All others, no drop, and the query is left as it is.
         End If
     End Sub
 
@@ -212,15 +202,26 @@ ByVal e As System.Windows.Forms.DragEventArgs) Handles txtQuery.DragEnter
         sMessages = ""
         QuerySequenceNumber += 1
         Dim TempSequenceNumber As Integer = QuerySequenceNumber
+        ' The query fills this run's own dataset and messages: a run that Stop left going on the
+        ' database must not write into those of the run that replaced it.
+        Dim ds As DataSet = myDataSet
+        Dim Messages As String = ""
         'start stopwatch
-        MyStopWatch.Start()
+        MyStopWatch.Restart()
         'Execute the query
-        If MGlobals.DatabaseConnections(ConnectionIndex).ExecuteQuery(myDataSet, txtQuery.Text, QuerySequenceNumber, sMessages) Then
+        Dim bExecuted As Boolean = MGlobals.DatabaseConnections(ConnectionIndex).ExecuteQuery(ds, txtQuery.Text, TempSequenceNumber, Messages)
+        ' A stopped run ends here, and its completion shows nothing.
+        If CType(sender, System.ComponentModel.BackgroundWorker).CancellationPending Then
+            e.Cancel = True
+            Exit Sub
+        End If
+        sMessages = Messages
+        If bExecuted Then
             QueryResultStatus = True
             ' The sequence number is captured before the call. If QuerySequenceNumber no longer
             ' matches afterwards, the results are not shown and only the messages are listed.
             If TempSequenceNumber <> QuerySequenceNumber Then
-                lstMessages.Items.Add(sMessages)
+                lstMessages.Invoke(Sub() lstMessages.Items.Add(Messages))
                 QueryResultStatus = False
             End If
         Else
@@ -233,7 +234,9 @@ ByVal e As System.Windows.Forms.DragEventArgs) Handles txtQuery.DragEnter
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Dim sGrid As DataGridView
-        If QueryResultStatus Then
+        ' A stopped run that a new run replaced leaves the window to that run.
+        If sender IsNot BackgroundWorker1 Then Exit Sub
+        If QueryResultStatus And Not e.Cancelled Then
             For i = 0 To myDataSet.Tables.Count - 1
                 Dim tp As TD.SandDock.TabPage = New TD.SandDock.TabPage
                 sGrid = New DataGridView
@@ -268,8 +271,9 @@ ByVal e As System.Windows.Forms.DragEventArgs) Handles txtQuery.DragEnter
     End Sub
 
     Private Sub tsbStopQuery_Click(sender As System.Object, e As System.EventArgs) Handles tsbStopQuery.Click
-        ' CancelAsync only sets CancellationPending. The buttons come back at once, and Execute
-        ' then replaces the pending worker.
+        ' CancelAsync only sets CancellationPending: the query goes on to its end on the database,
+        ' and its results are dropped. The buttons come back at once, and Execute then replaces the
+        ' pending worker.
         BackgroundWorker1.CancelAsync()
         tsbStopQuery.Enabled = False
         tsbExecute.Enabled = True

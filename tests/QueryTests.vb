@@ -92,10 +92,54 @@ Public Class QueryTests
                    q.tsbStopQuery.PerformClick()
                    Assert.True(q.tsbExecute.Enabled)
                    Assert.False(q.tsbStopQuery.Enabled)
-                   Dim until As Date = Date.Now.AddSeconds(30)
-                   Do While q.BackgroundWorker1.IsBusy AndAlso Date.Now < until
-                       Application.DoEvents()
-                   Loop
+                   WaitUntilDone(q.BackgroundWorker1)
+                   Assert.Equal(1, q.tabQueryResults.TabPages.Count)
+                   Assert.Empty(Messages(q))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Waits, with the message loop running, until a worker has ended and its completion has run.
+    ''' </summary>
+    Private Shared Sub WaitUntilDone(ByVal worker As ComponentModel.BackgroundWorker)
+        Dim until As Date = Date.Now.AddSeconds(30)
+        Do While worker.IsBusy AndAlso Date.Now < until
+            Application.DoEvents()
+        Loop
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub ARunAfterStopShowsItsOwnResultsAlone()
+        UI.Run(Sub()
+                   Dim f As FModeller = Nothing
+                   Dim q As FQuery = NewQuery(f)
+                   q.txtQuery.Text = "WITH RECURSIVE c(x) AS (SELECT 1 UNION ALL SELECT x + 1 FROM c WHERE x < 3000000) SELECT COUNT(*) FROM c"
+                   q.tsbExecute.PerformClick()
+                   q.tsbStopQuery.PerformClick()
+                   Dim stopped As ComponentModel.BackgroundWorker = q.BackgroundWorker1
+                   q.txtQuery.Text = "SELECT Name FROM Customer"
+                   q.tsbExecute.PerformClick()
+                   WaitUntilDone(stopped)
+                   WaitUntilDone(q.BackgroundWorker1)
+                   Assert.Equal(2, q.tabQueryResults.TabPages.Count)
+                   Dim grid As DataGridView = CType(q.tabQueryResults.TabPages(1).Controls(0), DataGridView)
+                   Assert.Equal({"Name"}, grid.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.HeaderText).ToArray())
+                   Assert.Equal({"3 rows returned."}, Messages(q))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TextDraggedOverTheEditorLeavesTheQueryAsItIs()
+        UI.Run(Sub()
+                   Dim f As FModeller = Nothing
+                   Dim q As FQuery = NewQuery(f, connect:=False)
+                   q.txtQuery.Text = "SELECT 1"
+                   Dim drag As New DragEventArgs(New DataObject(DataFormats.Text, "Customer"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+                   Raise.Event(q.txtQuery, "OnDragEnter", drag)
+                   Raise.Event(q.txtQuery, "OnDragOver", drag)
+                   Assert.Equal("SELECT 1", q.txtQuery.Text)
+                   Assert.Equal(DragDropEffects.None, drag.Effect)
                End Sub)
     End Sub
 
