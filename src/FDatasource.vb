@@ -77,6 +77,7 @@ Public Class FDatasource
         End Try
 
         Dim dt As DataTable = sqlConn.GetSchema("Databases")
+        sqlConn.Close()
 
         cboDatabases.Items.Clear()
         cboDatabases.Text = ""
@@ -293,6 +294,8 @@ Public Class FDatasource
             If EditIndex >= 0 Then
                 Select Case MsgBox("An existing datasource with this connection name already exists, and will be updated with these new connection settings.", MsgBoxStyle.Information + vbOKCancel, "Update Exiting Datasource?")
                     Case MsgBoxResult.Cancel
+                        ' The match is forgotten, so that OK with another name adds a new entry.
+                        EditIndex = -1
                         Exit Sub
                 End Select
             End If

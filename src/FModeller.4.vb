@@ -471,8 +471,8 @@ Partial Public Class FModeller
                 ' the parent also raises AfterSelect for that parent.
                 treeExplorer.SelectedNode = treeExplorer.SelectedNode.Parent
                 UpdateDatasourceNodes()
-                ' This also drops the connection, matched by name, from the database tree and from
-                ' the list of open connections.
+                ' This also drops the connection, matched by name, from the database tree, and closes
+                ' it and drops it from the list of open connections.
                 For x As Integer = 0 To treeDatabase.Nodes(0).Nodes.Count - 1
                     If treeDatabase.Nodes(0).Nodes(x).Text = Connectionname Then
                         treeDatabase.Nodes(0).Nodes.RemoveAt(x)
@@ -481,6 +481,7 @@ Partial Public Class FModeller
                 Next
                 For x As Integer = 0 To DatabaseConnections.Count - 1
                     If DatabaseConnections(x).ConnectionName = Connectionname Then
+                        DatabaseConnections(x).Connection.Close()
                         DatabaseConnections.RemoveAt(x)
                         Exit For
                     End If
@@ -532,6 +533,7 @@ Partial Public Class FModeller
                 If frm.DialogResult = Windows.Forms.DialogResult.OK Then
                     UpdateDatasourceNodes()
                 End If
+                frm.Dispose()
         End Select
     End Sub
 

@@ -186,9 +186,9 @@ Partial Public Class FModeller
                                     ' Sales.dbo.Orders.Id.
                                     columnNameFull = DatabaseConnections(ConnectionNumber).Database & "." & e.Node.Parent.Text & "." & e.Node.Text & "." & columnNameWithoutBrackets
                                     If CType(tblSchemaRow("iskey"), Boolean) Then
-                                        AddTreeViewNode(e.Node.Nodes, columnName, NodeType.DatabaseColumn, info, columnNameFull)
-                                    Else
                                         AddTreeViewNode(e.Node.Nodes, columnName, NodeType.DatabasePKColumn, info, columnNameFull)
+                                    Else
+                                        AddTreeViewNode(e.Node.Nodes, columnName, NodeType.DatabaseColumn, info, columnNameFull)
                                     End If
                                 Next
                             Catch ex As Exception
@@ -197,9 +197,10 @@ Partial Public Class FModeller
 
                         Case ConnectionType.OracleClientOdp
                             Try
-                                ' Restrictions for the Oracle "Columns" collection. Only the table
-                                ' name is given; Nothing leaves owner and column unfiltered.
-                                Dim params() As String = {Nothing, e.Node.Text, Nothing}
+                                ' Restrictions for the Oracle "Columns" collection: the owner, which
+                                ' is the schema node above the table, and the table name; Nothing
+                                ' leaves the column unfiltered.
+                                Dim params() As String = {e.Node.Parent.Text, e.Node.Text, Nothing}
                                 Dim dtSchema As DataTable = DatabaseConnections(ConnectionNumber).Connection.GetSchema("Columns", params)
                                 Dim info As String
                                 Dim columnName As String
@@ -293,6 +294,7 @@ Partial Public Class FModeller
                                     End If
                                     AddTreeViewNode(e.Node.Nodes, columnName, NodeType.DatabaseColumn, columnTooltip, columnNameFull)
                                 End While
+                                dr.Close()
                             Catch ex As Exception
                                 MsgBox(ex.Message)
                             End Try
@@ -300,14 +302,14 @@ Partial Public Class FModeller
                             Try
                                 Dim cmd As New OleDb.OleDbCommand
                                 cmd.Connection = DatabaseConnections(ConnectionNumber).Connection
-                                ' The join with sys.extended_properties is an inner join on
-                                ' MS_Description, so a column appears only if it has that
-                                ' property. The parameters are positional: schema first, then
-                                ' table.
+                                ' The join with sys.extended_properties is a left join on
+                                ' MS_Description, so a column without that property is listed
+                                ' with no comment. The parameters are positional: schema first,
+                                ' then table.
                                 cmd.CommandText = "select c.name as column_name, " &
                                     " st.name as data_type, c.max_length as data_length, c.precision as data_precision, c.scale as data_scale, c.is_nullable as nullable, ep.value as comments" &
-                                    " from sys.columns c, sys.tables t, sys.schemas sc, sys.types st, sys.extended_properties ep " & _
-                                    "                                where(c.object_id = t.object_id) and t.schema_id = sc.schema_id and c.user_type_id= st.user_type_id and c.system_type_id = st.system_type_id and c.column_id = ep.minor_id and c.object_id = ep.major_id and ep.name = 'MS_Description' and ep.class_desc = 'OBJECT_OR_COLUMN' and sc.name = ? and t.name = ? "
+                                    " from sys.tables t, sys.schemas sc, sys.types st, sys.columns c left join sys.extended_properties ep on c.column_id = ep.minor_id and c.object_id = ep.major_id and ep.name = 'MS_Description' and ep.class_desc = 'OBJECT_OR_COLUMN' " & _
+                                    "                                where(c.object_id = t.object_id) and t.schema_id = sc.schema_id and c.user_type_id= st.user_type_id and c.system_type_id = st.system_type_id and sc.name = ? and t.name = ? "
                                 cmd.Parameters.AddWithValue("schema_name", e.Node.Parent.Text)
                                 cmd.Parameters.AddWithValue("table_name", e.Node.Text)
                                 Dim dr As OleDb.OleDbDataReader = cmd.ExecuteReader
@@ -328,8 +330,9 @@ Partial Public Class FModeller
                                             ' max_length 100 and is shown as 50.
                                             info = info & " (" & dr.GetValue(2) / 2 & ")"
                                     End Select
-                                    ' is_nullable is 1 for nullable columns.
-                                    If dr.GetValue("5") = 1 Then
+                                    ' is_nullable is a bit, read as 1 or as True for nullable
+                                    ' columns.
+                                    If CBool(dr.GetValue("5")) Then
                                         info = info & ", NULL)"
                                     Else
                                         info = info & ", NOT NULL)"
@@ -351,6 +354,7 @@ Partial Public Class FModeller
 
                                     AddTreeViewNode(e.Node.Nodes, columnName, NodeType.DatabaseColumn, columnTooltip, columnNameFull)
                                 End While
+                                dr.Close()
 
                             Catch ex As Exception
                                 MsgBox(ex.Message)
@@ -362,8 +366,8 @@ Partial Public Class FModeller
                                 Dim cmd As New Odbc.OdbcCommand(
                                     "select c.name as column_name, " &
                                     " st.name as data_type, c.max_length as data_length, c.precision as data_precision, c.scale as data_scale, c.is_nullable as nullable, ep.value as comments" &
-                                    " from sys.columns c, sys.tables t, sys.schemas sc, sys.types st, sys.extended_properties ep " & _
-                                    "                                where(c.object_id = t.object_id) and t.schema_id = sc.schema_id and c.user_type_id= st.user_type_id and c.system_type_id = st.system_type_id and c.column_id = ep.minor_id and c.object_id = ep.major_id and ep.name = 'MS_Description' and ep.class_desc = 'OBJECT_OR_COLUMN' and sc.name = ? and t.name = ? ",
+                                    " from sys.tables t, sys.schemas sc, sys.types st, sys.columns c left join sys.extended_properties ep on c.column_id = ep.minor_id and c.object_id = ep.major_id and ep.name = 'MS_Description' and ep.class_desc = 'OBJECT_OR_COLUMN' " & _
+                                    "                                where(c.object_id = t.object_id) and t.schema_id = sc.schema_id and c.user_type_id= st.user_type_id and c.system_type_id = st.system_type_id and sc.name = ? and t.name = ? ",
                                     CType(DatabaseConnections(ConnectionNumber).Connection, Odbc.OdbcConnection))
                                 cmd.Parameters.AddWithValue("schema_name", e.Node.Parent.Text)
                                 cmd.Parameters.AddWithValue("table_name", e.Node.Text)
@@ -382,7 +386,7 @@ Partial Public Class FModeller
                                         Case "NCHAR", "NVARCHAR"
                                             info = info & " (" & dr.GetValue(2) / 2 & ")"
                                     End Select
-                                    If dr.GetValue("5") = 1 Then
+                                    If CBool(dr.GetValue("5")) Then
                                         info = info & ", NULL)"
                                     Else
                                         info = info & ", NOT NULL)"
@@ -403,6 +407,7 @@ Partial Public Class FModeller
 
                                     AddTreeViewNode(e.Node.Nodes, columnName, NodeType.DatabaseColumn, columnTooltip, columnNameFull)
                                 End While
+                                dr.Close()
 
                             Catch ex As Exception
                                 MsgBox(ex.Message)
@@ -457,6 +462,7 @@ Partial Public Class FModeller
                                     End If
                                     AddTreeViewNode(e.Node.Nodes, columnName, NodeType.DatabaseColumn, columnTooltip, columnNameFull)
                                 End While
+                                dr.Close()
                             Catch ex As Exception
                                 MsgBox(ex.Message)
                             End Try
@@ -551,7 +557,7 @@ Partial Public Class FModeller
                             ' first-seen order.
                             Dim i As Integer = FindChildIndexInNodes(e.Node, r(Schema).ToString)
                             If i = -1 Then
-                                schemaNode = AddTreeViewNode(e.Node.Nodes, CType(r(Schema), String), NodeType.DatabaseSchema, "", "")
+                                schemaNode = AddTreeViewNode(e.Node.Nodes, r(Schema).ToString, NodeType.DatabaseSchema, "", "")
                                 i = schemaNode.Index
                             End If
                             ' Views are tagged DatabaseTable, so selecting one loads its columns

@@ -75,12 +75,14 @@ Partial Public Class FModeller
 
         Dim GR As New FGenerateReport
         GR.ShowDialog()
+        GR.Dispose()
         GR = Nothing
     End Sub
 
     Private Sub PrintToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbPrint.Click
         Dim GR As New FGenerateReport
         GR.ShowDialog()
+        GR.Dispose()
         GR = Nothing
     End Sub
 
@@ -98,7 +100,9 @@ Partial Public Class FModeller
         treeDatabase.SelectedNode.ImageIndex = 23
         treeDatabase.SelectedNode.SelectedImageIndex = 23
         treeDatabase.SelectedNode.Tag = 50
-
+        tsbConnect.Enabled = True
+        tsbDisconnect.Enabled = False
+        tsbNewQueryFromDB.Enabled = False
 
     End Sub
 
@@ -198,11 +202,11 @@ Partial Public Class FModeller
         If treeDatabase.SelectedNode Is Nothing Then Exit Sub
 
 
-        ' Only Tag 50 nodes are connected. For any other node this only resynchronises the button
-        ' states.
+        ' Only Tag 50 nodes are connected, and the buttons change only when the connection opens.
+        ' For any other node this only resynchronises the button states.
         If treeDatabase.SelectedNode.Tag = 50 Then
 
-            OpenDBConnection(treeDatabase.SelectedNode)
+            If Not OpenDBConnection(treeDatabase.SelectedNode) Then Exit Sub
             tsbConnect.Enabled = False
             tsbDisconnect.Enabled = True
             tsbNewQueryFromDB.Enabled = True
@@ -251,6 +255,7 @@ Partial Public Class FModeller
         If DS.DialogResult = Windows.Forms.DialogResult.OK Then
             UpdateDatasourceNodes()
         End If
+        DS.Dispose()
 
     End Sub
 
@@ -267,9 +272,9 @@ Partial Public Class FModeller
             If MyModel.DatasourceConnections(i).ConnectionName = txt Then
 
                 MyModel.DatasourceConnections(i).AutoConnect = AutoConnectToolStripMenuItem.Checked
-                ' Ticking connects; assumes data source i is child i of the first database tree node,
-                ' so both lists must stay in the same order.
-                If AutoConnectToolStripMenuItem.Checked Then
+                ' Ticking connects a source that is not connected yet; assumes data source i is child i
+                ' of the first database tree node, so both lists must stay in the same order.
+                If AutoConnectToolStripMenuItem.Checked AndAlso treeDatabase.Nodes(0).Nodes(i).Tag = 50 Then
                     treeDatabase.SelectedNode = treeDatabase.Nodes(0).Nodes(i)
                     OpenDBConnection(GetDatabaseConnectionNodeFromTree(MyModel.DatasourceConnections(i).ConnectionName))
                 End If

@@ -69,6 +69,23 @@ Public Class DataSourceTests
     End Sub
 
     <Fact>
+    Public Sub CancelledUpdateThenAnotherNameAddsASecondSource()
+        Dim second As String = Db.ShopDatabase()
+        UI.Run(Sub()
+                   Dim f As FModeller = Db.ModelWithShop()
+                   UI.Answer(Sub(d)
+                                 Db.OdbcSource("Shop", second)(d)
+                                 CType(d, FDatasource).txtODBCName.Text = "Stock"
+                                 CType(d, FDatasource).btnOK.PerformClick()
+                                 If d.Visible Then d.Close()
+                             End Sub, Sub(d) UI.Click(d, "Cancel"))
+                   f.tsbNewConnection.PerformClick()
+                   Assert.Equal({"Shop", "Stock"}, MGlobals.MyModel.DatasourceConnections.Select(Function(c) c.ConnectionName).ToArray())
+                   Assert.Equal({"Shop", "Stock"}, Texts(f.treeDatabase.Nodes(0).Nodes))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EditReopensFilledInAndOkReplaces()
         Dim shown As String = Nothing
         UI.Run(Sub()
@@ -153,10 +170,34 @@ Public Class DataSourceTests
                    Assert.Equal({"Tables", "Views"}, Texts(node.Nodes))
                    Assert.True(f.tsbDisconnect.Enabled)
                    f.DisconnectToolStripMenuItem.PerformClick()
+                   Assert.False(f.tsbDisconnect.Enabled)
+                   Assert.True(f.tsbConnect.Enabled)
                    Assert.Equal(50, node.Tag)
                    Assert.Empty(node.Nodes)
                    Assert.Empty(MGlobals.DatabaseConnections)
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FailedToolbarConnectLeavesTheSourceConnectable()
+        Dim title As String = Nothing
+        UI.Run(Sub()
+                   Dim f As FModeller = App.Restart()
+                   App.NewModel(f, "Sales", IO.Path.Combine(App.NewFolder(), "Sales.kimball"))
+                   UI.Answer(Db.OdbcSource("Gone", "/no/such/folder/gone.db"))
+                   f.tsbNewConnection.PerformClick()
+                   Dim node As TreeNode = f.treeDatabase.Nodes(0).Nodes(0)
+                   Raise.Event(f.treeDatabase, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0))
+                   UI.Answer(Sub(d)
+                                 title = d.Text
+                                 UI.Click(d, "OK")
+                             End Sub)
+                   f.tsbConnect.PerformClick()
+                   Assert.Equal(50, node.Tag)
+                   Assert.True(f.tsbConnect.Enabled)
+                   Assert.False(f.tsbDisconnect.Enabled)
+               End Sub)
+        Assert.Equal("Unable to open connection to datasource: Gone", title)
     End Sub
 
     <Fact>
@@ -180,6 +221,46 @@ Public Class DataSourceTests
                    Assert.Equal(CInt(MGlobals.NodeType.DatabaseColumn), table.Nodes(1).Tag)
                End Sub)
         Assert.NotNull(message)
+    End Sub
+
+    ''' <summary>
+    ''' An ODBC source of the SQL Server kind (type 4) reads its columns from the SQL Server catalog;
+    ''' here a SQLite file with the catalog's tables, attached as "sys", stands in for the server.
+    ''' Only Name has a description, and only Name is nullable, as a bit.
+    ''' </summary>
+    <Fact>
+    Public Sub SqlServerSourceListsColumnsWithAndWithoutDescriptionAndTheirNulls()
+        Dim catalog As String = IO.Path.Combine(App.NewFolder(), "sys.db")
+        Using c As New System.Data.Odbc.OdbcConnection("Driver=SQLite3;Database=" & catalog)
+            c.Open()
+            For Each sql As String In {"CREATE TABLE tables (object_id INT, schema_id INT, name TEXT)",
+                                       "CREATE TABLE schemas (schema_id INT, name TEXT)",
+                                       "CREATE TABLE types (user_type_id INT, system_type_id INT, name TEXT)",
+                                       "CREATE TABLE columns (object_id INT, column_id INT, name TEXT, user_type_id INT, system_type_id INT, max_length INT, precision INT, scale INT, is_nullable BIT)",
+                                       "CREATE TABLE extended_properties (major_id INT, minor_id INT, name TEXT, class_desc TEXT, value TEXT)",
+                                       "INSERT INTO tables VALUES (10, 1, 'Customer')",
+                                       "INSERT INTO schemas VALUES (1, 'dbo')",
+                                       "INSERT INTO types VALUES (56, 56, 'int'), (231, 231, 'nvarchar')",
+                                       "INSERT INTO columns VALUES (10, 1, 'CustomerID', 56, 56, 4, 10, 0, 0), (10, 2, 'Name', 231, 231, 100, 0, 0, 1)",
+                                       "INSERT INTO extended_properties VALUES (10, 2, 'MS_Description', 'OBJECT_OR_COLUMN', 'Customer name')"}
+                Using command As New System.Data.Odbc.OdbcCommand(sql, c)
+                    command.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+        UI.Run(Sub()
+                   Dim f As FModeller = Db.ModelWithShop()
+                   MGlobals.MyModel.DatasourceConnections(0).ConnectionType = 4
+                   Dim node As TreeNode = Db.Connect(f)
+                   Using attach As New System.Data.Odbc.OdbcCommand("ATTACH DATABASE '" & catalog & "' AS sys", CType(MGlobals.DatabaseConnections(0).Connection, System.Data.Odbc.OdbcConnection))
+                       attach.ExecuteNonQuery()
+                   End Using
+                   Dim schema As TreeNode = f.AddTreeViewNode(node.Nodes(0).Nodes, "dbo", MGlobals.NodeType.DatabaseSchema, "", "")
+                   Dim table As TreeNode = f.AddTreeViewNode(schema.Nodes, "Customer", MGlobals.NodeType.DatabaseTable, "", "")
+                   f.treeDatabase.SelectedNode = table
+                   Assert.Equal({"CustomerID", "Name"}, Texts(table.Nodes))
+                   Assert.Equal({"(int, NOT NULL)", "Customer name (nvarchar (50), NULL)"}, table.Nodes.Cast(Of TreeNode)().Select(Function(n) n.ToolTipText).ToArray())
+               End Sub)
     End Sub
 
     ''' <summary>
