@@ -18,15 +18,15 @@ Partial Public Class FModeller
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Every command key is also posted to the active tabbed document's window. Returning False in
-    ''' both branches reports the key as unhandled, and the base ProcessCmdKey is never called.
+    ''' Every command key is also posted to the active tabbed document's window. Both branches then
+    ''' hand the key to the base ProcessCmdKey, which fires the menus' shortcut keys.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         If DocMgr.ActiveTabbedDocument Is Nothing Then
-            Return False
+            Return MyBase.ProcessCmdKey(msg, keyData)
         Else
             SendMessage(DocMgr.ActiveTabbedDocument.Handle, msg.Msg, msg.WParam, msg.LParam)
-            Return False
+            Return MyBase.ProcessCmdKey(msg, keyData)
         End If
     End Function
 

@@ -41,6 +41,7 @@ Partial Public Class FModeller
         If My.Settings.LastModelPath1 = "" Then
             mnuRecentModels.Enabled = False
         Else
+            mnuRecentModels.Enabled = True
             ModelItem = New ToolStripMenuItem
             ' The leading "&" makes the slot number the menu access key, for example "&1
             ' C:\m.kimball" opens with Alt+1.
@@ -151,15 +152,16 @@ Partial Public Class FModeller
             Exit Function
         End If
 
-        ' The box is shown only when the Autosave setting is off and a prompt was asked for;
-        ' otherwise ret stays 0 and nothing is saved here.
+        ' The box is shown only when the Autosave setting is off and a prompt was asked for. With
+        ' Autosave on the model is saved without asking; with no prompt asked for, ret stays 0 and
+        ' nothing is saved here.
         If Not My.Settings.Autosave And SavePrompt = True Then
             ' MsgBoxStyle.OkCancel (1) Or AbortRetryIgnore (2) gives 3, which is the Yes/No/Cancel
             ' button set, so the result is 6 (Yes), 7 (No) or 2 (Cancel).
             ret = MsgBox("Do you want to save your current model? If you do not any unsaved changes will be lost.", CType(MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question, MsgBoxStyle), "Save current model?")
         End If
 
-        If ret = 6 Then
+        If ret = 6 Or (My.Settings.Autosave And SavePrompt) Then
             SaveModel(ModelPath)
         ElseIf ret = 2 Then
             'User clicked on cancel
@@ -289,12 +291,14 @@ Partial Public Class FModeller
         
 
         ' The model is closed before the new file is read, so a failed read leaves no model open.
-        CloseModel()
+        ' False because the save prompt was already handled just above.
+        CloseModel(False)
 
         tssStatus.Text = "Opening.."
         If My.Computer.FileSystem.FileExists(sFilename) Then
+            Dim fs As FileStream = Nothing
             Try
-                Dim fs As New FileStream(sFilename, FileMode.Open)
+                fs = New FileStream(sFilename, FileMode.Open)
                 Dim ser As New XmlSerializer(GetType(CModel))
                 MyModel = CType(ser.Deserialize(fs), DModeller.CModel)
                 fs.Close()
@@ -319,9 +323,10 @@ Partial Public Class FModeller
 
                         'Create backup file
                         File.Delete(sFilename + ".backup" + MyModel.ModelFormat)
-                        ' The original is moved aside before SaveModel rewrites the same path, so
-                        ' the old-format file survives as the backup.
-                        File.Move(sFilename, sFilename + ".backup" + MyModel.ModelFormat)
+                        ' The original is copied aside before SaveModel rewrites the same path, so
+                        ' the old-format file survives as the backup, and stays where it was when
+                        ' SaveModel writes nothing.
+                        File.Copy(sFilename, sFilename + ".backup" + MyModel.ModelFormat)
                         SaveModel(sFilename)
                     Else
                         ' False skips the save prompt, since the model was just read and the file
@@ -337,7 +342,7 @@ Partial Public Class FModeller
 
                         'Create backup file
                         File.Delete(sFilename + ".backup" + MyModel.ModelFormat)
-                        File.Move(sFilename, sFilename + ".backup" + MyModel.ModelFormat)
+                        File.Copy(sFilename, sFilename + ".backup" + MyModel.ModelFormat)
                         SaveModel(sFilename)
                     Else
                         CloseModel(False)
@@ -367,6 +372,8 @@ Partial Public Class FModeller
                 ' when a model is loaded.
                 treeExplorer.SelectedNode = treeExplorer.Nodes(0).Nodes(0)
             Catch ex As Exception
+                ' A file that cannot be read is let go.
+                If fs IsNot Nothing Then fs.Close()
                 MsgBox(ex.Message)
             End Try
 
@@ -449,6 +456,8 @@ Partial Public Class FModeller
             tssStatus.Text = "Ready"
             MyModel.ModelChanged = False
         Catch ex As Exception
+            ' The file is let go, as far as it was written.
+            If writer IsNot Nothing Then writer.Close()
             MsgBox(ex.Message)
         End Try
 

@@ -21,7 +21,8 @@ Public Class FNewWizard
         Else
             SaveFileDialog1.InitialDirectory = My.Settings.ProjectPath
         End If
-        SaveFileDialog1.ShowDialog()
+        ' A cancelled file dialog keeps the wizard open, as a blank name does.
+        If SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
         Me.DialogResult = Windows.Forms.DialogResult.OK
         ' The name is stored as typed. Only the description is trimmed.

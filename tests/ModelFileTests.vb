@@ -27,6 +27,25 @@ Public Class ModelFileTests
     End Sub
 
     <Fact>
+    Public Sub CancelledFileDialogKeepsTheWizardAndMakesNoModel()
+        Dim openAfterCancel As Boolean
+        UI.Answer(Sub(d)
+                      CType(d, FNewWizard).txtName.Text = "Sales"
+                      UI.Click(d, "OK")
+                      openAfterCancel = d.Visible
+                      UI.Click(d, "Cancel")
+                  End Sub, Sub(d) UI.Click(d, "Cancel"))
+        UI.Run(Sub()
+                   Dim f As FModeller = App.Restart()
+                   f.NewModelToolStripMenuItem.PerformClick()
+                   Assert.Null(MGlobals.MyModel)
+                   Assert.Empty(f.treeExplorer.Nodes(0).Nodes)
+               End Sub)
+        Assert.True(openAfterCancel)
+        Assert.Empty(UI.Unanswered)
+    End Sub
+
+    <Fact>
     Public Sub ModelTabRenamesNodeAndKeepsDescriptionAndNotes()
         UI.Run(Sub()
                    Dim f As FModeller = App.Restart()
@@ -134,6 +153,24 @@ Public Class ModelFileTests
     End Sub
 
     <Fact>
+    Public Sub OlderFormatUnregisteredSaysRegisterAndLeavesFile()
+        Dim path As String = OldModelFile("0.9")
+        Dim before As String = File.ReadAllText(path)
+        Dim message As String = Nothing
+        UI.Run(Sub()
+                   MGlobals.bRegistered = False
+                   Dim f As FModeller = App.Restart()
+                   UI.Answer(UI.ChooseFile(path), UI.Ok(), Sub(d)
+                                                               message = d.Text
+                                                               UI.Click(d, "OK")
+                                                           End Sub)
+                   f.tsbOpen.PerformClick()
+               End Sub)
+        Assert.Equal("Registration is free!", message)
+        Assert.Equal(before, File.ReadAllText(path))
+    End Sub
+
+    <Fact>
     Public Sub OlderFormatCancelClosesModelAndLeavesFile()
         Dim path As String = OldModelFile("0.7")
         Dim before As String = File.ReadAllText(path)
@@ -221,16 +258,36 @@ Public Class ModelFileTests
     End Sub
 
     <Fact>
-    Public Sub CloseWithAutosaveAsksNothing()
+    Public Sub CloseWithAutosaveSavesWithoutAsking()
+        Dim path As String = IO.Path.Combine(App.NewFolder(), "Sales.kimball")
         UI.Run(Sub()
                    App.Settings.Autosave = True
                    Dim f As FModeller = App.Restart()
-                   App.NewModel(f, "Sales", IO.Path.Combine(App.NewFolder(), "Sales.kimball"))
+                   App.NewModel(f, "Sales", path)
+                   MGlobals.MyModel.Notes = "Weekly loads"
                    MGlobals.MyModel.ModelChanged = True
                    UI.Answer()
+                   MGlobals.bRegistered = True
                    f.CloseMenuItem.PerformClick()
+                   MGlobals.bRegistered = False
                    App.Settings.Autosave = False
                    Assert.Null(MGlobals.MyModel)
+               End Sub)
+        Assert.Empty(UI.Unanswered)
+        Assert.Contains("<Notes>Weekly loads</Notes>", File.ReadAllText(path))
+    End Sub
+
+    <Fact>
+    Public Sub OpenWithChangesAsksOnceAndNoOpensTheFile()
+        Dim path As String = OldModelFile("0.92")
+        UI.Run(Sub()
+                   App.Settings.Autosave = False
+                   Dim f As FModeller = App.Restart()
+                   App.NewModel(f, "Sales", IO.Path.Combine(App.NewFolder(), "Sales.kimball"))
+                   MGlobals.MyModel.ModelChanged = True
+                   UI.Answer(UI.ChooseFile(path), Sub(d) UI.Click(d, "No"))
+                   f.tsbOpen.PerformClick()
+                   Assert.Equal("Old", MGlobals.MyModel.Name)
                End Sub)
         Assert.Empty(UI.Unanswered)
     End Sub

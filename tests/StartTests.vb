@@ -62,6 +62,22 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub MenuShortcutKeyReachesItsMenuItem()
+        Dim wizard As Boolean
+        UI.Run(Sub()
+                   Dim f As FModeller = App.Restart()
+                   UI.Answer(Sub(d)
+                                 wizard = TypeOf d Is FNewWizard
+                                 UI.Click(d, "Cancel")
+                             End Sub)
+                   Dim keyN As Message = Message.Create(f.Handle, &H100, New IntPtr(Keys.N), IntPtr.Zero)
+                   Dim handled As Object = GetType(Form).GetMethod("ProcessCmdKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {keyN, Keys.Control Or Keys.N})
+                   Assert.True(CBool(handled))
+               End Sub)
+        Assert.True(wizard)
+    End Sub
+
+    <Fact>
     Public Sub ExitKeepsSizeAndPlaceForNextStart()
         UI.Run(Sub()
                    Dim f As FModeller = App.Restart()
