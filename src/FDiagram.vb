@@ -108,8 +108,8 @@ Public Class FDiagram
                     For i = 0 To MyModel.Dimensions(jdim).Attributes.Count - 1
                         DimensionNew.ListBox1.Items.Add(MyModel.Dimensions(jdim).Attributes(i).Name)
                     Next i
-                    ' Drops the first attribute name. A dimension with no attributes makes
-                    ' RemoveAt raise an error.
+                    ' Drops the blank item that Entity's designer puts first, so the list holds
+                    ' the attribute names alone, and is empty for a dimension without attributes.
                     DimensionNew.ListBox1.Items.RemoveAt(0)
 
                     If MyModel.MeasureGroups(iMeasure).DimensionUsages(idim).DimensionLocation Is Nothing Then

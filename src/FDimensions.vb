@@ -387,6 +387,7 @@ Public Class FDimensions
     End Sub
 
     Private Sub grdDimensions_CellMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles grdDimensions.CellMouseDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
 
         'go back to Explorer.
         For node As Integer = 0 To FModeller.treeExplorer.SelectedNode.Nodes.Count - 1

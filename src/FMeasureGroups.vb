@@ -70,7 +70,7 @@ Public Class FMeasureGroups
         Dim i As Integer = grdMeasureGroups.SelectedRows.Count
         For Each Row As DataGridViewRow In grdMeasureGroups.SelectedRows
             If Row.Index <> grdMeasureGroups.RowCount - 1 Then
-                guidKeyValue = CType(grdMeasureGroups.Item(COL_ID, grdMeasureGroups.SelectedRows(iGrid).Index).Value, Guid)
+                guidKeyValue = CType(grdMeasureGroups.Item(COL_ID, Row.Index).Value, Guid)
                 For modelRow = 0 To MyModel.MeasureGroups.Count - 1
                     If MyModel.MeasureGroups(modelRow).ID = guidKeyValue Then
                         MyModel.MeasureGroups.RemoveAt(modelRow)
@@ -269,7 +269,10 @@ Public Class FMeasureGroups
                 grdMeasureGroups.Rows.Insert(RowSelected, 1)
                 grdMeasureGroups.Item(COL_NAME, RowSelected).Value = treenodSource.Text
                 grdMeasureGroups.Item(COL_DESC, RowSelected).Value = treenodSource.ToolTipText
+                ' The default type, as Insert gives it.
+                grdMeasureGroups.Item(COL_TYPE, RowSelected).Value = "Standard"
                 Dim oMeasureGroup As New CModel.MeasureGroup
+                oMeasureGroup.MeasureGroupType = "Standard"
                 oMeasureGroup.MeasureGroupName = CType(grdMeasureGroups.Item(COL_NAME, RowSelected).Value, String)
                 oMeasureGroup.Description = CType(grdMeasureGroups.Item(COL_DESC, RowSelected).Value, String)
                 oMeasureGroup.ID = System.Guid.NewGuid

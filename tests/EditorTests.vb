@@ -147,7 +147,9 @@ Public Class EditorTests
                    Dim matrix As FMatrix = CType(App.ActiveEditor(f), FMatrix)
                    Assert.Equal({"Customer", "Date"}, matrix.grdMatrix.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.HeaderText).ToArray())
                    Assert.Equal(1, matrix.grdMatrix.RowCount)
+                   MGlobals.MyModel.ModelChanged = False
                    Tick(matrix, 1, True)
+                   Assert.True(MGlobals.MyModel.ModelChanged)
                    App.SelectNode(f, "Sales", "Bus Matrix")
                    Assert.Equal({False, True}, {matrix.grdMatrix(0, 0).FormattedValue, matrix.grdMatrix(1, 0).FormattedValue})
                    matrix.grdMatrix.CurrentCell = matrix.grdMatrix(1, 0)
@@ -241,8 +243,10 @@ Public Class EditorTests
                    matrix.grdMatrix.CurrentCell = matrix.grdMatrix(0, 0)
                    matrix.txtNotes.Text = "By buyer"
                    App.SelectNode(f, "Sales")
+                   MGlobals.MyModel.ModelChanged = False
                    App.SelectNode(f, "Sales", "Bus Matrix")
                    Assert.Equal("By buyer", mg.DimensionUsages.Single().Notes)
+                   Assert.False(MGlobals.MyModel.ModelChanged)
                End Sub)
     End Sub
 
