@@ -39,6 +39,7 @@ Public Class FDiagram
 
     Public Sub LoadFromModel(ByVal MeasureGroupGUID As Guid)
         'clear everything
+        canvas.Dispose()
         canvas = New ShapeContainer
         ' On the first load both lists are empty and nothing is disposed.
         For j = 0 To Dimensions.Count - 1
