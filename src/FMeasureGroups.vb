@@ -61,7 +61,6 @@ Public Class FMeasureGroups
 
 
     Private Sub DeleteMeasureGroup()
-        Dim iGrid As Integer
         Dim guidKeyValue As Guid
         Dim modelRow As Integer
         ' Under Mono a right-click starts editing the current cell; that edit ends here, so that
