@@ -1,4 +1,3 @@
-Imports DModeller.DataAccess
 Imports System.Data.OracleClient
 Imports TD.SandDock
 

@@ -9,7 +9,6 @@ Imports System
 Imports System.Deployment.Application
 Imports ICSharpCode.TextEditor
 Imports ICSharpCode.TextEditor.Document
-Imports DataAnalysis
 Imports TD.SandDock
 
 
