@@ -31,7 +31,7 @@ Public Class DatabaseConnection
 
             Dim DataAdapter As Common.DbDataAdapter
             Select Case ConnectionType
-                Case 0, 1 'OLE DB
+                Case MGlobals.ConnectionType.SqlServerOleDb, MGlobals.ConnectionType.OracleOleDb
                     Dim oleDbCommand As OleDbCommand = New OleDbCommand()
                     oleDbCommand.CommandText = sSQL
                     ' Both types need an OleDbConnection in Connection; any other object raises an
@@ -39,11 +39,11 @@ Public Class DatabaseConnection
                     oleDbCommand.Connection = CType(Connection, OleDbConnection)
                     oleDbCommand.CommandType = CommandType.Text
                     DataAdapter = New OleDbDataAdapter(oleDbCommand)
-                Case 2 'SqlClient
+                Case MGlobals.ConnectionType.SqlClient
                     DataAdapter = New SqlDataAdapter(New SqlCommand(sSQL, CType(Connection, SqlConnection)))
-                Case 3 'OracleClient
+                Case MGlobals.ConnectionType.OracleClient
                     DataAdapter = New OracleDataAdapter(New OracleCommand(sSQL, CType(Connection, OracleConnection)))
-                Case 4, 5, 6 'ODBC
+                Case MGlobals.ConnectionType.SqlServerOdbc, MGlobals.ConnectionType.OracleOdbc, MGlobals.ConnectionType.JetOdbc
                     DataAdapter = New OdbcDataAdapter(New OdbcCommand(sSQL, CType(Connection, OdbcConnection)))
                 Case Else
                     Return True

@@ -181,7 +181,7 @@ Public Class FDatasource
         myConn.ConnectionType = cboDataSourceType.SelectedIndex
         Select Case myConn.ConnectionType
 
-            Case 2 '; "Microsoft SQL Server (SqlClient)")
+            Case ConnectionType.SqlClient
                 myConn.DatabaseName = cboDatabases.Text
                 myConn.ServerInstance = cboServers.Text
                 myConn.IntegratedSecurity = rdoWinAuth.Checked
@@ -198,7 +198,7 @@ Public Class FDatasource
                     myConn.ConnectionString &= "User=" & txtUsername.Text.ToString & ";Password=" & txtPassword.Text.ToString & ";"
                 End If
 
-            Case 3 '"Oracle Database (OracleClient)")
+            Case ConnectionType.OracleClient
 
                 myConn.ConnectionName = txtOracleConnName.Text
                 myConn.ServerInstance = ""
@@ -225,7 +225,7 @@ Public Class FDatasource
                     myConn.ConnectionString = "SERVER=(DESCRIPTION=(ADDRESS=(PROTOCOL=TCP)(HOST=" & txtOracleHostname.Text & ")(PORT=" & txtOraclePort.Text & "))(CONNECT_DATA=(SERVICE_NAME=" & txtOracleSID.Text & ")));uid=" & myConn.UserName & ";pwd=" & myConn.Password & ";Persist Security Info=True"
                 End If
 
-            Case 1 '; "Oracle Database (OLE DB)"
+            Case ConnectionType.OracleOleDb
                 myConn.ConnectionName = txtOracleConnName.Text
                 myConn.DatabaseName = txtOracleTNS.Text
                 myConn.ServerInstance = ""
@@ -240,7 +240,7 @@ Public Class FDatasource
                 myConn.ConnectionString = "Provider=MSDAORA;Data Source=" & txtOracleTNS.Text & ";User Id=" & myConn.UserName & ";Password=" & myConn.Password & ";Persist Security Info=True"
 
 
-            Case 0 ' Case "Microsoft SQL Server (OLE DB)"
+            Case ConnectionType.SqlServerOleDb
                 myConn.DatabaseName = cboDatabases.Text
                 myConn.ServerInstance = cboServers.Text
                 myConn.IntegratedSecurity = rdoWinAuth.Checked
@@ -254,7 +254,7 @@ Public Class FDatasource
                     myConn.ConnectionString &= "User=" & txtUsername.Text.ToString & ";Password=" & txtPassword.Text.ToString & ";"
                 End If
 
-            Case 4, 5, 6
+            Case ConnectionType.SqlServerOdbc, ConnectionType.OracleOdbc, ConnectionType.JetOdbc
 
                 ' An empty connection name falls back to the DSN name, which is also the key used
                 ' for the duplicate check below.
@@ -373,13 +373,13 @@ Public Class FDatasource
         TabControl1.Controls.Add(Me.tabConnString)
         Me.Cursor = Cursors.WaitCursor
         Select Case cboDataSourceType.SelectedIndex
-            Case 3 '"Oracle Database (OracleClient)"
+            Case ConnectionType.OracleClient
                 TestOracleConnection()
-            Case 2 ' "Microsoft SQL Server (SqlClient)"
+            Case ConnectionType.SqlClient
                 TestSqlConnection()
-            Case 0, 1 '; "Oracle Database (OLE DB)"
+            Case ConnectionType.SqlServerOleDb, ConnectionType.OracleOleDb
                 TestOleDBConnection()
-            Case 4, 5, 6
+            Case ConnectionType.SqlServerOdbc, ConnectionType.OracleOdbc, ConnectionType.JetOdbc
                 TestOdbcConnection()
         End Select
         ' ConnString is assigned before Open, so the label shows the string from this test even
@@ -455,9 +455,9 @@ Public Class FDatasource
         Try
 
             Select Case cboDataSourceType.SelectedIndex
-                Case 1 '; "Oracle Database (OLE DB)"
+                Case ConnectionType.OracleOleDb
                     ConnString = "Provider=MSDAORA;Data Source=" & txtOracleTNS.Text & ";User Id=" & txtOracleUsername.Text & ";Password=" & txtOraclePassword.Text & ";"
-                Case 0 ' Case "Microsoft SQL Server (OLE DB)"
+                Case ConnectionType.SqlServerOleDb
                     ConnString = "Server=" & cboServers.Text & ";"
                     If rdoWinAuth.Checked Then
                         ConnString &= "Integrated Security=SSPI;"
@@ -538,17 +538,17 @@ Public Class FDatasource
         ' The Oracle and ODBC panels lie over the SQL Server controls in Panel1, so the SQL Server
         ' types only need both panels hidden.
         Select Case cboDataSourceType.SelectedIndex
-            Case 2 ' "Microsoft SQL Server (SqlClient)"
+            Case ConnectionType.SqlClient
 
                 pnlOracle.Visible = False
                 pnlODBC.Visible = False
 
-            Case 0 ' Case "Microsoft SQL Server (OLE DB)"
+            Case ConnectionType.SqlServerOleDb
 
                 pnlOracle.Visible = False
                 pnlODBC.Visible = False
 
-            Case 3 '"Oracle Database (OracleClient)"
+            Case ConnectionType.OracleClient
 
 
                 pnlOracle.Visible = True
@@ -560,7 +560,7 @@ Public Class FDatasource
                 txtOracleHostname.Enabled = False
                 rdoBasic.Enabled = True
 
-            Case 1 '; "Oracle Database (OLE DB)"
+            Case ConnectionType.OracleOleDb
 
                 pnlOracle.Visible = True
                 pnlODBC.Visible = False
@@ -573,7 +573,7 @@ Public Class FDatasource
                 txtOraclePort.Enabled = False
                 txtOracleHostname.Enabled = False
 
-            Case 4, 5, 6
+            Case ConnectionType.SqlServerOdbc, ConnectionType.OracleOdbc, ConnectionType.JetOdbc
                 pnlOracle.Visible = False
                 pnlODBC.Visible = True
                 ' If DSN mode is already selected, its CheckedChanged handler does not run, so the
@@ -620,7 +620,7 @@ Public Class FDatasource
                 cboDataSourceType.SelectedIndex = EditConn.ConnectionType
 
                 Select Case EditConn.ConnectionType
-                    Case 2 'Microsoft SQL Server (SqlClient)
+                    Case ConnectionType.SqlClient
                         'Set Database Connection
                         cboServers.Text = EditConn.ServerInstance
                         cboDatabases.Text = EditConn.DatabaseName
@@ -628,7 +628,7 @@ Public Class FDatasource
                         rdoSQLServerAuth.Checked = Not EditConn.IntegratedSecurity
                         txtUsername.Text = EditConn.UserName
                         txtPassword.Text = EditConn.Password
-                    Case 3 'Oracle 
+                    Case ConnectionType.OracleClient
                         'Oracle
                         txtOracleConnName.Text = EditConn.ConnectionName
                         txtOracleUsername.Text = EditConn.UserName
@@ -643,14 +643,14 @@ Public Class FDatasource
                             txtOraclePort.Text = EditConn.OraclePort
                             txtOracleSID.Text = EditConn.OracleSID
                         End If
-                    Case 1 'Oracle (OLE DB)
+                    Case ConnectionType.OracleOleDb
                         'Oracle
                         txtOracleConnName.Text = EditConn.ConnectionName
                         txtOracleTNS.Text = EditConn.DatabaseName
                         txtOracleUsername.Text = EditConn.UserName
                         txtOraclePassword.Text = EditConn.Password
                         txtOracleTNS.Text = EditConn.OracleTNS
-                    Case 0 'Microsoft SQL Server (OLE DB)
+                    Case ConnectionType.SqlServerOleDb
                         'Set Database Connection
                         cboServers.Text = EditConn.ServerInstance
                         cboDatabases.Text = EditConn.DatabaseName
@@ -661,7 +661,7 @@ Public Class FDatasource
                             txtUsername.Text = EditConn.UserName
                             txtPassword.Text = EditConn.Password
                         End If
-                    Case 4, 5, 6
+                    Case ConnectionType.SqlServerOdbc, ConnectionType.OracleOdbc, ConnectionType.JetOdbc
                         txtDSNName.Text = EditConn.ODBCDSNName
                         txtODBCUsername.Text = EditConn.UserName
                         txtODBCPassword.Text = EditConn.Password

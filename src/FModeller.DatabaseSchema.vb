@@ -47,7 +47,7 @@ Partial Public Class FModeller
                                         AddTreeViewNode(e.Node.Nodes(i).Nodes, r("table_Name"), NodeType.DatabaseTable, "", "")
                                     End If
                                 Next
-                            Case ConnectionType.OracleClientOdp
+                            Case ConnectionType.OracleClient
                                 For Each r As DataRow In dtSchema.Rows
                                     ' This branch has no filter, so every row is grouped under its
                                     ' OWNER.
@@ -58,10 +58,10 @@ Partial Public Class FModeller
                                     End If
                                     AddTreeViewNode(e.Node.Nodes(i).Nodes, r("TABLE_NAME"), NodeType.DatabaseTable, "", "")
                                 Next
-                            Case ConnectionType.OleDb, ConnectionType.Odbc
+                            Case ConnectionType.OracleOleDb, ConnectionType.SqlServerOleDb
                                 For Each r As DataRow In dtSchema.Rows
                                     ' Rows whose schema is DBNull are skipped, so tables without a
-                                    ' schema are not shown for OleDb and Odbc.
+                                    ' schema are not shown for the OLE DB sources.
                                     If r("table_schema") IsNot DBNull.Value Then
                                         Dim i As Integer = FindChildIndexInNodes(e.Node, r("table_schema").ToString)
                                         If i = -1 Then
@@ -71,7 +71,7 @@ Partial Public Class FModeller
                                         AddTreeViewNode(e.Node.Nodes(i).Nodes, r("TABLE_NAME"), NodeType.DatabaseTable, "", "")
                                     End If
                                 Next
-                            Case ConnectionType.SqLite
+                            Case ConnectionType.SqlServerOdbc
                                 For Each r As DataRow In dtSchema.Rows
                                     ' This provider spells the schema column "table_schem".
                                     If r("table_schem") IsNot DBNull.Value Then
@@ -83,9 +83,9 @@ Partial Public Class FModeller
                                         AddTreeViewNode(e.Node.Nodes(i).Nodes, r("TABLE_NAME"), NodeType.DatabaseTable, "", "")
                                     End If
                                 Next
-                            Case ConnectionType.Progress
+                            Case ConnectionType.OracleOdbc
                                 For Each r As DataRow In dtSchema.Rows
-                                    ' Progress groups tables by table_owner.
+                                    ' ODBC for Oracle groups tables by table_owner.
                                     If r("table_owner") IsNot DBNull.Value Then
                                         Dim i As Integer = FindChildIndexInNodes(e.Node, r("table_owner").ToString)
                                         If i = -1 Then
@@ -95,7 +95,7 @@ Partial Public Class FModeller
                                         AddTreeViewNode(e.Node.Nodes(i).Nodes, r("TABLE_NAME"), NodeType.DatabaseTable, "", "")
                                     End If
                                 Next
-                            Case ConnectionType.MySql
+                            Case ConnectionType.JetOdbc
                                 For Each r As DataRow In dtSchema.Rows
                                     ' For this provider tables are grouped by TABLE_TYPE rather
                                     ' than by schema.
@@ -195,7 +195,7 @@ Partial Public Class FModeller
                                 MsgBox(ex.Message)
                             End Try
 
-                        Case ConnectionType.OracleClientOdp
+                        Case ConnectionType.OracleClient
                             Try
                                 ' Restrictions for the Oracle "Columns" collection: the owner, which
                                 ' is the schema node above the table, and the table name; Nothing
@@ -238,7 +238,7 @@ Partial Public Class FModeller
                             Catch ex As Exception
                                 MsgBox(ex.Message)
                             End Try
-                        Case ConnectionType.OleDb
+                        Case ConnectionType.OracleOleDb
                             Try
                                 Dim cmd As OleDb.OleDbCommand = New OleDb.OleDbCommand
                                 cmd.Connection = DatabaseConnections(ConnectionNumber).Connection
@@ -298,7 +298,7 @@ Partial Public Class FModeller
                             Catch ex As Exception
                                 MsgBox(ex.Message)
                             End Try
-                        Case ConnectionType.Odbc
+                        Case ConnectionType.SqlServerOleDb
                             Try
                                 Dim cmd As New OleDb.OleDbCommand
                                 cmd.Connection = DatabaseConnections(ConnectionNumber).Connection
@@ -359,7 +359,7 @@ Partial Public Class FModeller
                             Catch ex As Exception
                                 MsgBox(ex.Message)
                             End Try
-                        Case ConnectionType.SqLite
+                        Case ConnectionType.SqlServerOdbc
                             Try
                                 ' Same catalog query and positional schema-then-table parameters
                                 ' as the branch above, issued through ODBC.
@@ -412,13 +412,13 @@ Partial Public Class FModeller
                             Catch ex As Exception
                                 MsgBox(ex.Message)
                             End Try
-                        Case ConnectionType.Progress
+                        Case ConnectionType.OracleOdbc
                             Try
                                 Dim cmd As New Odbc.OdbcCommand
                                 cmd.Connection = DatabaseConnections(ConnectionNumber).Connection
-                                ' Same data-dictionary query as the OleDb branch, issued through
-                                ' ODBC. The owner and table_name parameters are bound in the order
-                                ' they are added.
+                                ' Same data-dictionary query as the Oracle OLE DB branch, issued
+                                ' through ODBC. The owner and table_name parameters are bound in the
+                                ' order they are added.
                                 cmd.CommandText = "select a.column_name, data_type,data_length, data_precision, data_scale, nullable, c.comments " &
                                     " from all_tab_cols a , all_col_comments c where a.owner = ? and a.table_name = ? and  a.owner = c.owner And a.table_name = c.table_name And a.column_name = c.column_name  order by column_id"
                                 cmd.Parameters.AddWithValue("owner", e.Node.Parent.Text)
@@ -466,7 +466,7 @@ Partial Public Class FModeller
                             Catch ex As Exception
                                 MsgBox(ex.Message)
                             End Try
-                        Case ConnectionType.MySql
+                        Case ConnectionType.JetOdbc
                             Try
                                 Dim cmd As New Odbc.OdbcCommand
                                 cmd.Connection = DatabaseConnections(ConnectionNumber).Connection
@@ -529,21 +529,21 @@ Partial Public Class FModeller
 
 
                     Select Case DatabaseConnections(ConnectionNumber).ConnectionType
-                        ' Odbc, OleDb and SqlClient share the same column names in the "Views"
-                        ' collection; the other providers use their own.
-                        Case ConnectionType.Odbc, ConnectionType.OleDb, ConnectionType.SqlClient
+                        ' The OLE DB and SqlClient sources share the same column names in the
+                        ' "Views" collection; the other providers use their own.
+                        Case ConnectionType.SqlServerOleDb, ConnectionType.OracleOleDb, ConnectionType.SqlClient
                             Schema = "table_schema"
                             TableView = "table_name"
-                        Case ConnectionType.OracleClientOdp
+                        Case ConnectionType.OracleClient
                             Schema = "OWNER"
                             TableView = "view_name"
-                        Case ConnectionType.SqLite
+                        Case ConnectionType.SqlServerOdbc
                             Schema = "table_schem"
                             TableView = "table_name"
-                        Case ConnectionType.Progress
+                        Case ConnectionType.OracleOdbc
                             Schema = "TABLE_OWNER"
                             TableView = "TABLE_name"
-                        Case ConnectionType.MySql
+                        Case ConnectionType.JetOdbc
                             ' For this provider views are grouped by TABLE_TYPE, the same as its
                             ' tables.
                             Schema = "TABLE_TYPE"

@@ -604,16 +604,16 @@ Partial Public Class FModeller
         ' open connection" message instead of an unhandled error.
         DBObject = New Object
         Select Case MyModel.DatasourceConnections.Item(DSIndex).ConnectionType
-            Case 2 'MSSQL
+            Case ConnectionType.SqlClient
 
                 DBObject = New SqlConnection
-            Case 3 'Oracle 
+            Case ConnectionType.OracleClient
 
                 DBObject = New OracleConnection
-            Case 0, 1 'MSAccess, 
+            Case ConnectionType.SqlServerOleDb, ConnectionType.OracleOleDb
                 DBObject = New OleDbConnection
 
-            Case 4, 5, 6
+            Case ConnectionType.SqlServerOdbc, ConnectionType.OracleOdbc, ConnectionType.JetOdbc
 
                 DBObject = New System.Data.Odbc.OdbcConnection
         End Select

@@ -61,16 +61,17 @@ Module MGlobals
     End Enum
 
     ''' <summary>
-    ''' The catalog each cboDataSourceType index is browsed with, by its position in that list.
+    ''' The kinds of data source, by their position in cboDataSourceType: the catalog each is
+    ''' browsed with and the provider OpenDBConnection opens it through.
     ''' </summary>
     Public Enum ConnectionType
-        Odbc = 0
-        OleDb = 1
+        SqlServerOleDb = 0
+        OracleOleDb = 1
         SqlClient = 2
-        OracleClientOdp = 3
-        SqLite = 4
-        Progress = 5
-        MySql = 6
+        OracleClient = 3
+        SqlServerOdbc = 4
+        OracleOdbc = 5
+        JetOdbc = 6
     End Enum
 
     ''' <summary>

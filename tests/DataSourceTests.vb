@@ -42,7 +42,7 @@ Public Class DataSourceTests
                    App.SelectNode(f, "Sales", "Datasources")
                    f.NewExplorerTreeMenuItem.PerformClick()
                    Assert.Equal("Shop", MGlobals.MyModel.DatasourceConnections.Single().ConnectionName)
-                   Assert.Equal(6, MGlobals.MyModel.DatasourceConnections(0).ConnectionType)
+                   Assert.Equal(CInt(MGlobals.ConnectionType.JetOdbc), MGlobals.MyModel.DatasourceConnections(0).ConnectionType)
                    Assert.Equal({"Shop"}, Texts(App.SelectNode(f, "Sales", "Datasources").Nodes))
                    Assert.Equal({"Shop"}, Texts(f.treeDatabase.Nodes(0).Nodes))
                    Assert.Equal(50, f.treeDatabase.Nodes(0).Nodes(0).Tag)
@@ -250,7 +250,7 @@ Public Class DataSourceTests
         End Using
         UI.Run(Sub()
                    Dim f As FModeller = Db.ModelWithShop()
-                   MGlobals.MyModel.DatasourceConnections(0).ConnectionType = 4
+                   MGlobals.MyModel.DatasourceConnections(0).ConnectionType = MGlobals.ConnectionType.SqlServerOdbc
                    Dim node As TreeNode = Db.Connect(f)
                    Using attach As New System.Data.Odbc.OdbcCommand("ATTACH DATABASE '" & catalog & "' AS sys", CType(MGlobals.DatabaseConnections(0).Connection, System.Data.Odbc.OdbcConnection))
                        attach.ExecuteNonQuery()

@@ -113,7 +113,7 @@ Public Class ModelFileTests
                    MGlobals.MyModel.SubjectAreas.Add(New CModel.SubjectArea With {.ID = Guid.NewGuid, .SubjectAreaName = "Orders"})
                    MGlobals.MyModel.Dimensions.Add(New CModel.Dimension With {.ID = Guid.NewGuid, .DimensionName = "Customer"})
                    MGlobals.MyModel.MeasureGroups.Add(New CModel.MeasureGroup With {.ID = Guid.NewGuid, .MeasureGroupName = "Sales"})
-                   MGlobals.MyModel.DatasourceConnections.Add(New CModel.DatasourceConnection With {.ConnectionName = "Shop", .ConnectionType = 6})
+                   MGlobals.MyModel.DatasourceConnections.Add(New CModel.DatasourceConnection With {.ConnectionName = "Shop", .ConnectionType = MGlobals.ConnectionType.JetOdbc})
                    MGlobals.bRegistered = True
                    f.SaveModelToolStripMenuItem.PerformClick()
                    MGlobals.bRegistered = False
