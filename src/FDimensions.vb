@@ -302,7 +302,7 @@ Public Class FDimensions
 
         Select Case newNode.Tag
 
-            Case 26, 27        'Tables, Views
+            Case NodeType.DatabaseTable, NodeType.DatabaseView
 
                 'bail out if no attributes.
                 If newNode.Nodes.Count = 0 Then

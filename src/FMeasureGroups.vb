@@ -249,9 +249,9 @@ Public Class FMeasureGroups
             Exit Sub
         End If
         treenodSource = CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode)
-        ' Only nodes tagged 26 or 27 create a group; any other dropped node is ignored.
+        ' Only table and view nodes create a group; any other dropped node is ignored.
         Select Case treenodSource.Tag
-            Case 26, 27
+            Case NodeType.DatabaseTable, NodeType.DatabaseView
                 ' The child nodes become the facts; a table or view that has not been loaded has
                 ' none.
                 If treenodSource.Nodes.Count = 0 Then

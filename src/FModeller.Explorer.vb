@@ -46,7 +46,7 @@ Partial Public Class FModeller
 
         Select Case e.Node.Tag
             ' Model.
-            Case 1
+            Case NodeTypes.DimModel
                 Dim bNewWindow As Boolean = False
                 If tdModel Is Nothing Then
                     bNewWindow = True
@@ -322,7 +322,7 @@ Partial Public Class FModeller
             AutoConnectToolStripMenuItem.Visible = False
 
             Select Case e.Node.Tag
-                Case 1
+                Case NodeTypes.DimModel
                     CloseExplorerMenuItem.Visible = True
                 Case 22
                     NewExplorerTreeMenuItem.Visible = True
@@ -651,8 +651,8 @@ Partial Public Class FModeller
         treeDatabase.SelectedNode.Tag = 24
         Try
             ' Placeholder "Tables" and "Views" nodes are added under the opened connection.
-            AddTreeViewNode(treeDatabase.SelectedNode.Nodes, "Tables", 30, "", "")
-            AddTreeViewNode(treeDatabase.SelectedNode.Nodes, "Views", 31, "", "")
+            AddTreeViewNode(treeDatabase.SelectedNode.Nodes, "Tables", NodeType.Database, "", "")
+            AddTreeViewNode(treeDatabase.SelectedNode.Nodes, "Views", NodeType.DatabaseViews, "", "")
         Catch ex As Exception
             MsgBox(ex.Message & Chr(13) & "Problem enumerating objects in Database. Please check you have sufficient security privileges to access these database objects.")
             Me.Cursor = Cursors.Default

@@ -502,7 +502,7 @@ Partial Public Class FModeller
         treeExplorer.ImageList = imgicons
         ' RootNode is left pointing at the explorer root, after being set to the data-source root
         ' just above.
-        RootNode = AddTreeViewNode(treeExplorer.Nodes, "Models", 0, "", "")
+        RootNode = AddTreeViewNode(treeExplorer.Nodes, "Models", NodeTypes.DimModelFolder, "", "")
         treeExplorer.SelectedNode = treeExplorer.Nodes(0)
 
         If bRegistered Then
@@ -630,13 +630,13 @@ Partial Public Class FModeller
 
         treeExplorer.Nodes.Clear()
         treeExplorer.ImageList = imgicons
-        RootNode = AddTreeViewNode(treeExplorer.Nodes, "Models", 0, "", "")
+        RootNode = AddTreeViewNode(treeExplorer.Nodes, "Models", NodeTypes.DimModelFolder, "", "")
 
         ' With no model only the "Models" root is shown and the title has no model name.
         If Not MyModel Is Nothing Then
-            newnode = AddTreeViewNode(RootNode.Nodes, MyModel.Name, 1, "", "")
+            newnode = AddTreeViewNode(RootNode.Nodes, MyModel.Name, NodeTypes.DimModel, "", "")
 
-            ' The numbers are image indexes into imgicons.
+            ' The numbers are the tags that treeExplorer_AfterSelect tells these nodes apart by.
             AddTreeViewNode(newnode.Nodes, "Subject Areas", 15, "", "")
             AddTreeViewNode(newnode.Nodes, "Bus Matrix", 2, "", "")
             AddTreeViewNode(newnode.Nodes, "Measure Groups", 3, "", "")
