@@ -1,7 +1,7 @@
 Public Class FDimensions
 
     ''' <summary>
-    ''' Literal indexes 0, 1 and 2 elsewhere in this class assume this column order.
+    ''' These indexes must follow the column order set in the designer.
     ''' </summary>
     Private Const COL_ID As Integer = 0
     Private Const COL_NAME As Integer = 1
@@ -21,17 +21,17 @@ Public Class FDimensions
         grdDimensions.RowCount = MyModel.Dimensions.Count + 1
 
         For rowIndex As Integer = 0 To MyModel.Dimensions.Count - 1
-            grdDimensions(0, rowIndex).Value = MyModel.Dimensions(rowIndex).ID
-            grdDimensions(1, rowIndex).Value = MyModel.Dimensions(rowIndex).DimensionName
-            grdDimensions(2, rowIndex).Value = MyModel.Dimensions(rowIndex).Description
-            grdDimensions(0, rowIndex).Style.BackColor = System.Drawing.SystemColors.Control
+            grdDimensions(COL_ID, rowIndex).Value = MyModel.Dimensions(rowIndex).ID
+            grdDimensions(COL_NAME, rowIndex).Value = MyModel.Dimensions(rowIndex).DimensionName
+            grdDimensions(COL_DESC, rowIndex).Value = MyModel.Dimensions(rowIndex).Description
+            grdDimensions(COL_ID, rowIndex).Style.BackColor = System.Drawing.SystemColors.Control
 
         Next
 
         If My.Settings.ShowGUIDS = True Then
-            grdDimensions.Columns(0).Visible = True
+            grdDimensions.Columns(COL_ID).Visible = True
         Else
-            grdDimensions.Columns(0).Visible = False
+            grdDimensions.Columns(COL_ID).Visible = False
         End If
 
         ' .NET makes the first row current when the grid fills; Mono waits for a click.
@@ -57,7 +57,7 @@ Public Class FDimensions
 
             ' The new-row placeholder has no dimension behind it, so it is skipped.
             If r.Index <> grdDimensions.RowCount - 1 Then
-                id = grdDimensions(0, r.Index).Value
+                id = grdDimensions(COL_ID, r.Index).Value
                 For index = 0 To MyModel.Dimensions.Count - 1
                     If MyModel.Dimensions(index).ID = id Then
                         MyModel.Dimensions.RemoveAt(index)
@@ -80,7 +80,7 @@ Public Class FDimensions
 
     Private Sub grdDimensions_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdDimensions.CellEndEdit
         ' A row without an ID is not yet in the model, so its edited cell is shown in red.
-        If grdDimensions(0, e.RowIndex).Value Is Nothing Then
+        If grdDimensions(COL_ID, e.RowIndex).Value Is Nothing Then
             grdDimensions(e.ColumnIndex, e.RowIndex).Style.ForeColor = System.Drawing.Color.Red
         Else
             grdDimensions(e.ColumnIndex, e.RowIndex).Style.ForeColor = System.Drawing.Color.Black
@@ -142,7 +142,7 @@ Public Class FDimensions
         grdDimensions.ClearSelection()
         grdDimensions.Rows(Index).Selected = True
         ' Placing the current cell on the name column lets typing start editing straight away.
-        grdDimensions.CurrentCell = grdDimensions(1, Index)
+        grdDimensions.CurrentCell = grdDimensions(COL_NAME, Index)
     End Sub
 
     Public Sub UpdateDimensionModel()
@@ -173,25 +173,25 @@ Public Class FDimensions
 
                 'If reqd, then give dimension a name. Otherwise it causes problems
 
-                If grdDimensions(1, rowIndex).Value Is Nothing Then
-                    grdDimensions(1, rowIndex).Value = "[New]"
+                If grdDimensions(COL_NAME, rowIndex).Value Is Nothing Then
+                    grdDimensions(COL_NAME, rowIndex).Value = "[New]"
                 End If
 
                 dim1 = New CModel.Dimension
-                dim1.DimensionName = grdDimensions(1, rowIndex).Value
-                dim1.Description = grdDimensions(2, rowIndex).Value
+                dim1.DimensionName = grdDimensions(COL_NAME, rowIndex).Value
+                dim1.Description = grdDimensions(COL_DESC, rowIndex).Value
 
                 ' A row with no ID has just been inserted. It gets a fresh Guid here, and that
                 ' Guid is written back to the grid so later rebuilds keep it.
-                If grdDimensions(0, rowIndex).Value Is Nothing Then
+                If grdDimensions(COL_ID, rowIndex).Value Is Nothing Then
 
                     dim1.ID = Guid.NewGuid
-                    grdDimensions(0, rowIndex).Value = dim1.ID
+                    grdDimensions(COL_ID, rowIndex).Value = dim1.ID
                     MyModel.AddNewDimAuditColumns(dim1, 0)
 
                 Else
 
-                    dim1.ID = grdDimensions(0, rowIndex).Value
+                    dim1.ID = grdDimensions(COL_ID, rowIndex).Value
 
                     idLoop = FindDimensionIndexFromID(oldDimensions, dim1.ID.ToString)
                     ' An ID that is not in the old list keeps whatever attributes and columns a
@@ -232,7 +232,7 @@ Public Class FDimensions
 
         For selectedIndexNo = 0 To (grdDimensions.SelectedRows.Count - 1)
             If grdDimensions.SelectedRows(selectedIndexNo).Index <> grdDimensions.RowCount - 1 Then
-                id = grdDimensions(0, grdDimensions.SelectedRows(selectedIndexNo).Index).Value
+                id = grdDimensions(COL_ID, grdDimensions.SelectedRows(selectedIndexNo).Index).Value
                 For index = 0 To MyModel.Dimensions.Count - 1
                     If MyModel.Dimensions(index).ID = id Then
                         MyModel.Dimensions.RemoveAt(index)
@@ -393,7 +393,7 @@ Public Class FDimensions
         For node As Integer = 0 To FModeller.treeExplorer.SelectedNode.Nodes.Count - 1
             ' Only the children of the explorer's current selection are searched, matched on the
             ' dimension name. The first match wins.
-            If FModeller.treeExplorer.SelectedNode.Nodes(node).Text = grdDimensions(1, e.RowIndex).Value Then
+            If FModeller.treeExplorer.SelectedNode.Nodes(node).Text = grdDimensions(COL_NAME, e.RowIndex).Value Then
                 FModeller.treeExplorer.SelectedNode = FModeller.treeExplorer.SelectedNode.Nodes(node)
                 Exit For
             End If

@@ -50,9 +50,9 @@ Public Class FMeasureGroups
             grdMeasureGroups.Item(COL_DIMS, i).Value = sDimList
         Next
         If My.Settings.ShowGUIDS = True Then
-            grdMeasureGroups.Columns(0).Visible = True
+            grdMeasureGroups.Columns(COL_ID).Visible = True
         Else
-            grdMeasureGroups.Columns(0).Visible = False
+            grdMeasureGroups.Columns(COL_ID).Visible = False
         End If
         ' .NET makes the first row current when the grid fills; Mono waits for a click.
         grdMeasureGroups.CurrentCell = grdMeasureGroups.Item(COL_NAME, 0)

@@ -40,9 +40,9 @@ Public Class FSubjectAreas
         End If
 
         If My.Settings.ShowGUIDS Then
-            grdSubjectAreas.Columns(0).Visible = True
+            grdSubjectAreas.Columns(COL_ID).Visible = True
         Else
-            grdSubjectAreas.Columns(0).Visible = False
+            grdSubjectAreas.Columns(COL_ID).Visible = False
         End If
         ' .NET makes the first row current when the grid fills; Mono waits for a click.
         grdSubjectAreas.CurrentCell = grdSubjectAreas.Item(COL_SUBJECT_AREA, 0)
@@ -65,7 +65,7 @@ Public Class FSubjectAreas
             ' ending it later does not put the deleted row back into the model.
             grdSubjectAreas.EndEdit()
             ' The ID cell holds the Guid, and only the first model entry with that ID is removed.
-            subjectAreaID = grdSubjectAreas.Item(0, RowSelected).Value
+            subjectAreaID = grdSubjectAreas.Item(COL_ID, RowSelected).Value
             For i = 0 To MyModel.SubjectAreas.Count - 1
                 If MyModel.SubjectAreas(i).ID = subjectAreaID Then
                     MyModel.SubjectAreas.RemoveAt(i)
@@ -87,7 +87,7 @@ Public Class FSubjectAreas
     ''' The edited cell is drawn red while its row still has no ID, black once it has one.
     ''' </summary>
     Private Sub grd_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdSubjectAreas.CellEndEdit
-        If grdSubjectAreas.Item(0, e.RowIndex).Value Is Nothing Then
+        If grdSubjectAreas.Item(COL_ID, e.RowIndex).Value Is Nothing Then
             grdSubjectAreas.Item(e.ColumnIndex, e.RowIndex).Style.ForeColor = Color.Red
         Else
             grdSubjectAreas.Item(e.ColumnIndex, e.RowIndex).Style.ForeColor = Color.Black
@@ -148,7 +148,7 @@ Public Class FSubjectAreas
         grdSubjectAreas.ClearSelection()
         grdSubjectAreas.Rows(rowIndex).Selected = True
         ' Puts the cursor on the subject area cell of the new row.
-        grdSubjectAreas.CurrentCell = grdSubjectAreas.Item(1, rowIndex)
+        grdSubjectAreas.CurrentCell = grdSubjectAreas.Item(COL_SUBJECT_AREA, rowIndex)
     End Sub
 
     Public Sub UpdateSubjectAreasModel()
@@ -173,11 +173,11 @@ Public Class FSubjectAreas
                 newSubjetArea.SubjectAreaName = grdSubjectAreas.Item(COL_SUBJECT_AREA, i).Value
                 newSubjetArea.AnalysisArea = grdSubjectAreas.Item(COL_ANALYSIS_AREAS, i).Value
                 newSubjetArea.Notes = grdSubjectAreas.Item(COL_NOTES, i).Value
-                If grdSubjectAreas.Item(0, i).Value Is Nothing Then                  'ID is empty so this is a new subject area
+                If grdSubjectAreas.Item(COL_ID, i).Value Is Nothing Then                  'ID is empty so this is a new subject area
                     newSubjetArea.ID = Guid.NewGuid
                     grdSubjectAreas.Item(COL_ID, i).Value = newSubjetArea.ID
                 Else
-                    newSubjetArea.ID = grdSubjectAreas.Item(0, i).Value
+                    newSubjetArea.ID = grdSubjectAreas.Item(COL_ID, i).Value
                     j = FindSubjectAreaIndexFromID(tmpSubjectAreas, newSubjetArea.ID.ToString)
                     If j <> -1 Then
                         newSubjetArea.MeasureGroupUsages = CloneObject(tmpSubjectAreas(j).MeasureGroupUsages)
@@ -210,7 +210,7 @@ Public Class FSubjectAreas
         MyModel.ModelChanged = True
         For i = 0 To grdSubjectAreas.SelectedRows.Count - 1
             If Not grdSubjectAreas.SelectedRows.Item(i).Index = grdSubjectAreas.RowCount - 1 Then
-                subjectAreaID = grdSubjectAreas.Item(0, grdSubjectAreas.SelectedRows.Item(i).Index).Value
+                subjectAreaID = grdSubjectAreas.Item(COL_ID, grdSubjectAreas.SelectedRows.Item(i).Index).Value
                 For j = 0 To MyModel.SubjectAreas.Count - 1
                     If MyModel.SubjectAreas(j).ID = subjectAreaID Then
                         MyModel.SubjectAreas.RemoveAt(j)
