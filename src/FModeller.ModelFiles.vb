@@ -156,16 +156,14 @@ Partial Public Class FModeller
         ' Autosave on the model is saved without asking; with no prompt asked for, ret stays 0 and
         ' nothing is saved here.
         If Not My.Settings.Autosave And SavePrompt = True Then
-            ' MsgBoxStyle.OkCancel (1) Or AbortRetryIgnore (2) gives 3, which is the Yes/No/Cancel
-            ' button set, so the result is 6 (Yes), 7 (No) or 2 (Cancel).
-            ret = MsgBox("Do you want to save your current model? If you do not any unsaved changes will be lost.", CType(MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question, MsgBoxStyle), "Save current model?")
+            ret = MsgBox("Do you want to save your current model? If you do not any unsaved changes will be lost.", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "Save current model?")
         End If
 
-        If ret = 6 Or (My.Settings.Autosave And SavePrompt) Then
+        If ret = MsgBoxResult.Yes Or (My.Settings.Autosave And SavePrompt) Then
             SaveModel(ModelPath)
-        ElseIf ret = 2 Then
+        ElseIf ret = MsgBoxResult.Cancel Then
             'User clicked on cancel
-            Return 2
+            Return MsgBoxResult.Cancel
         End If
         Return ret
     End Function
@@ -176,7 +174,7 @@ Partial Public Class FModeller
         If Not MyModel Is Nothing Then
             If MyModel.ModelChanged Then
                 ' A cancelled save prompt stops shutdown; the caller then leaves the form open.
-                If AutoSave(True) = 2 Then
+                If AutoSave(True) = MsgBoxResult.Cancel Then
                     Return False
                 End If
             End If
@@ -283,7 +281,7 @@ Partial Public Class FModeller
     Private Sub OpenModel(ByVal sFilename As String)
         If Not MyModel Is Nothing Then
             If MyModel.ModelChanged Then
-                If AutoSave(True) = 2 Then
+                If AutoSave(True) = MsgBoxResult.Cancel Then
                     Return
                 End If
             End If
@@ -307,12 +305,11 @@ Partial Public Class FModeller
 
                 'Perform translations for different model formats
                 If CDbl(MyModel.ModelFormat) < CDbl("0.92") Then
-                    Dim bur As Integer
-                    bur = MsgBox("This model was created in a previous file format (" & MyModel.ModelFormat.ToString & "), and needs to be saved to bring it up to " & _
+                    Dim answer As Integer
+                    answer = MsgBox("This model was created in a previous file format (" & MyModel.ModelFormat.ToString & "), and needs to be saved to bring it up to " & _
                     "the current model format (0.92). A backup file will be created. If you dont want this, cancel will close the model unchanged.", MsgBoxStyle.Information Or MsgBoxStyle.OkCancel, "Old Model Format")
-                    ' 1 is the OK result of an OkCancel box; any other result closes the model
-                    ' unchanged.
-                    If bur = 1 Then
+                    ' Any answer but OK closes the model unchanged.
+                    If answer = MsgBoxResult.Ok Then
                         If CDbl(MyModel.ModelFormat) <= 0.7 Then
                             ' The button clicked in this box is not read; the connections are
                             ' cleared either way.
@@ -335,10 +332,10 @@ Partial Public Class FModeller
                         Return
                     End If
                 ElseIf CDbl(MyModel.ModelFormat) > CDbl("0.92") Then
-                    Dim bur As Integer
-                    bur = MsgBox("This model was created in a later version of Dimensional Modeler using a newer file format (" & MyModel.ModelFormat.ToString & "). This version of Dimensional Modeler supports model format " & _
+                    Dim answer As Integer
+                    answer = MsgBox("This model was created in a later version of Dimensional Modeler using a newer file format (" & MyModel.ModelFormat.ToString & "). This version of Dimensional Modeler supports model format " & _
                     "0.92 or earlier. Please upgrade Dimensional Modeler to ensure you can use all the information in this model file. If you continue, the model will be backed up, saved in the older format, and you will lose any additional model information not supported in this version.", MsgBoxStyle.Information Or MsgBoxStyle.OkCancel, "Overwrite Newer Model Format")
-                    If bur = 1 Then
+                    If answer = MsgBoxResult.Ok Then
 
                         'Create backup file
                         File.Delete(sFilename + ".backup" + MyModel.ModelFormat)
@@ -474,7 +471,7 @@ Partial Public Class FModeller
         ElseIf MyModel.ModelChanged Then
             ' PromptSave False makes AutoSave show no box, so a changed model is closed without
             ' saving.
-            If AutoSave(PromptSave) = 2 Then
+            If AutoSave(PromptSave) = MsgBoxResult.Cancel Then
                 Return False
             End If
         End If
@@ -530,7 +527,7 @@ Partial Public Class FModeller
 
         If Not MyModel Is Nothing Then
             If MyModel.ModelChanged Then
-                If AutoSave(True) = 2 Then
+                If AutoSave(True) = MsgBoxResult.Cancel Then
                     Return
                 End If
             End If
