@@ -4,7 +4,7 @@ Public NotInheritable Class FAboutBox
 
 #Region "Assembly Attribute Accessors"
 
-    Private Sub OKButton_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
+    Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
         Me.Close()
 
     End Sub

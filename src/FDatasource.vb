@@ -145,7 +145,7 @@ Public Class FDatasource
 
     End Sub
 
-    Private Sub btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
+    Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
 
         GetServers()
 
@@ -342,7 +342,7 @@ Public Class FDatasource
         txtUsername.ReadOnly = rdoWinAuth.Checked
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
@@ -600,7 +600,7 @@ Public Class FDatasource
         End If
     End Sub
 
-    Private Sub FNewDatasource_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FDatasource_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Index 1 is tabConnString. It stays referenced by its field, so btnTest_Click can add it
         ' back.
         TabControl1.Controls.Remove(Me.TabControl1.TabPages(1))

@@ -108,7 +108,7 @@ Public Class FGenerateReport
         oPara.Range.Font.Bold = Bold
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFinish.Click
+    Private Sub btnFinish_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFinish.Click
         ' The text box is used as typed; only the dialog adds the .docx extension.
         ReportOutputFile = txtOutput.Text
         GenerateReport(ReportOutputFile)

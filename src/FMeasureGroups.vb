@@ -156,7 +156,7 @@ Public Class FMeasureGroups
         bMeasureGroupGridReady = False
         ' Snapshot the groups before clearing, so each row's facts, dimension usages, diagram
         ' location and notes can be copied back by matching ID.
-        Dim such As List(Of CModel.MeasureGroup) = CType(CloneObject(MyModel.MeasureGroups), List(Of CModel.MeasureGroup))
+        Dim oldMeasureGroups As List(Of CModel.MeasureGroup) = CType(CloneObject(MyModel.MeasureGroups), List(Of CModel.MeasureGroup))
 
         MyModel.MeasureGroups.Clear()
         Dim oMeasureGroup As CModel.MeasureGroup
@@ -181,12 +181,12 @@ Public Class FMeasureGroups
                 oMeasureGroup.ID = CType(grdMeasureGroups.Item(COL_ID, i).Value, Guid)
                 ' If the ID is not in the snapshot (-1), only name, description, type and ID are
                 ' kept.
-                found = FindMeasureGroupIndexFromID(such, oMeasureGroup.ID)
+                found = FindMeasureGroupIndexFromID(oldMeasureGroups, oMeasureGroup.ID)
                 If found <> -1 Then
-                    oMeasureGroup.Facts = CType(CloneObject(such(found).Facts), List(Of CModel.Fact))
-                    oMeasureGroup.DimensionUsages = CType(CloneObject(such(found).DimensionUsages), List(Of CModel.DimensionUsage))
-                    oMeasureGroup.MeasureGroupLocation = CType(CloneObject(such(found).MeasureGroupLocation), CModel.DiagramLocation)
-                    oMeasureGroup.Notes = such(found).Notes
+                    oMeasureGroup.Facts = CType(CloneObject(oldMeasureGroups(found).Facts), List(Of CModel.Fact))
+                    oMeasureGroup.DimensionUsages = CType(CloneObject(oldMeasureGroups(found).DimensionUsages), List(Of CModel.DimensionUsage))
+                    oMeasureGroup.MeasureGroupLocation = CType(CloneObject(oldMeasureGroups(found).MeasureGroupLocation), CModel.DiagramLocation)
+                    oMeasureGroup.Notes = oldMeasureGroups(found).Notes
                 End If
             End If
             MyModel.MeasureGroups.Add(oMeasureGroup)
@@ -228,7 +228,7 @@ Public Class FMeasureGroups
         RowSelected = grdMeasureGroups.CurrentRow.Index
         DeleteMeasureGroup()
     End Sub
-    Private Sub grdDimensions_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles grdMeasureGroups.DragEnter
+    Private Sub grdMeasureGroups_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles grdMeasureGroups.DragEnter
         ' Only TreeNode data is accepted, and the last argument allows converted formats as well.
         If e.Data.GetDataPresent("System.Windows.Forms.TreeNode", True) Then
             e.Effect = DragDropEffects.Copy
@@ -237,7 +237,7 @@ Public Class FMeasureGroups
         End If
     End Sub
     Private Sub grd_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles grdMeasureGroups.DragDrop
-        Dim treenodSource As TreeNode
+        Dim treeNodeSource As TreeNode
         Dim hti As DataGridView.HitTestInfo
         Dim pt As Point = grdMeasureGroups.PointToClient(New Point(e.X, e.Y))
         hti = grdMeasureGroups.HitTest(pt.X, pt.Y)
@@ -248,13 +248,13 @@ Public Class FMeasureGroups
         If e.Data.GetDataPresent("System.Windows.Forms.TreeNode", True) = False Then
             Exit Sub
         End If
-        treenodSource = CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode)
+        treeNodeSource = CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode)
         ' Only table and view nodes create a group; any other dropped node is ignored.
-        Select Case treenodSource.Tag
+        Select Case treeNodeSource.Tag
             Case NodeType.DatabaseTable, NodeType.DatabaseView
                 ' The child nodes become the facts; a table or view that has not been loaded has
                 ' none.
-                If treenodSource.Nodes.Count = 0 Then
+                If treeNodeSource.Nodes.Count = 0 Then
                     MsgBox("No attributes are in your selection. Make sure you have loaded the table or view first to retrieve them before dragging.", MsgBoxStyle.Information, "No attribute data.")
                     Exit Sub
                 End If
@@ -266,8 +266,8 @@ Public Class FMeasureGroups
                 ' Inserting there makes this the last real row, which matches the Add to the end
                 ' of the model below.
                 grdMeasureGroups.Rows.Insert(RowSelected, 1)
-                grdMeasureGroups.Item(COL_NAME, RowSelected).Value = treenodSource.Text
-                grdMeasureGroups.Item(COL_DESC, RowSelected).Value = treenodSource.ToolTipText
+                grdMeasureGroups.Item(COL_NAME, RowSelected).Value = treeNodeSource.Text
+                grdMeasureGroups.Item(COL_DESC, RowSelected).Value = treeNodeSource.ToolTipText
                 ' The default type, as Insert gives it.
                 grdMeasureGroups.Item(COL_TYPE, RowSelected).Value = "Standard"
                 Dim oMeasureGroup As New CModel.MeasureGroup
@@ -277,12 +277,12 @@ Public Class FMeasureGroups
                 oMeasureGroup.ID = System.Guid.NewGuid
                 grdMeasureGroups.Item(COL_ID, RowSelected).Value = oMeasureGroup.ID
                 bMeasureGroupGridReady = True
-                For i As Integer = 0 To treenodSource.Nodes.Count - 1
+                For i As Integer = 0 To treeNodeSource.Nodes.Count - 1
                     Dim oFact As New CModel.Fact
                     oFact.ID = System.Guid.NewGuid
-                    oFact.Name = treenodSource.Nodes(i).Text
-                    oFact.Description = treenodSource.Nodes(i).ToolTipText
-                    oFact.LogicalSource = treenodSource.Nodes(i).Name
+                    oFact.Name = treeNodeSource.Nodes(i).Text
+                    oFact.Description = treeNodeSource.Nodes(i).ToolTipText
+                    oFact.LogicalSource = treeNodeSource.Nodes(i).Name
                     oMeasureGroup.Facts.Add(oFact)
                 Next
                 ' Audit columns are added while the group is still outside the model.

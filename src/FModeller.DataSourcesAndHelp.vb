@@ -57,7 +57,7 @@ Partial Public Class FModeller
 
     End Sub
 
-    Private Sub CloseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseExplorerMenuItem.Click
+    Private Sub CloseExplorerMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseExplorerMenuItem.Click
         CloseModel(True)
 
     End Sub
@@ -70,7 +70,7 @@ Partial Public Class FModeller
     End Sub
 
 
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GenerateReportMenuItem.Click
+    Private Sub GenerateReportMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GenerateReportMenuItem.Click
 
         Dim GR As New FGenerateReport
         GR.ShowDialog()
@@ -135,7 +135,7 @@ Partial Public Class FModeller
         LoadChangesRTF()
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
+    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
         Process.Start("www.producthome.example")
     End Sub
 

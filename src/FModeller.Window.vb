@@ -96,7 +96,7 @@ Partial Public Class FModeller
                 NewNode.ImageIndex = 19
             Case NodeTypes.TransformTask
                 NewNode.ImageIndex = 24
-            Case NodeTypes.Exterals
+            Case NodeTypes.Externals
                 NewNode.ImageIndex = 7
             Case NodeTypes.Predictions
                 NewNode.ImageIndex = 27

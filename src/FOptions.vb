@@ -108,10 +108,9 @@ Public Class FOptions
     End Sub
 
     ''' <summary>
-    ''' Handles btnFactAuditReset despite its name. Fact defaults differ from the dimension set only
-    ''' at row 4, ETL_RowIsCurrent bit.
+    ''' Fact defaults differ from the dimension set only at row 4, ETL_RowIsCurrent bit.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFactAuditReset.Click
+    Private Sub btnFactAuditReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFactAuditReset.Click
         grdColumnFacts.Rows.Clear()
         grdColumnFacts.RowCount = 7
         grdColumnFacts.Item(0, 0).Value = "ETL_ID"
@@ -167,7 +166,7 @@ Public Class FOptions
         CheckBox2.Checked = True
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         FModeller.SetRenderer()
     End Sub
 

@@ -39,7 +39,7 @@ Public Class FQuery
                                               0, ptc.X + ptc.Y * 65536) And 65535
         Return iResult
     End Function
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbExecute.Click
+    Private Sub tsbExecute_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbExecute.Click
         Execute()
     End Sub
 
@@ -176,7 +176,7 @@ Public Class FQuery
         End If
     End Sub
 
-    Private Sub TextBox1_DragOver(ByVal sender As Object, _
+    Private Sub txtQuery_DragEnter(ByVal sender As Object, _
 ByVal e As System.Windows.Forms.DragEventArgs) Handles txtQuery.DragEnter
         If e.Data.GetDataPresent("System.Windows.Forms.TreeNode", True) Then
             e.Effect = DragDropEffects.Copy
@@ -185,7 +185,7 @@ ByVal e As System.Windows.Forms.DragEventArgs) Handles txtQuery.DragEnter
         End If
     End Sub
 
-    Private Sub TextBox1_DragDrop(ByVal sender As Object, _
+    Private Sub txtQuery_DragDrop(ByVal sender As Object, _
     ByVal e As System.Windows.Forms.DragEventArgs) Handles txtQuery.DragDrop
         Dim s1 As String
         Dim s2 As String

@@ -155,7 +155,7 @@ Public Class FSubjectAreas
         Dim i As Integer
         Dim tmpSubjectAreas As List(Of CModel.SubjectArea)
 
-        Dim newSubjetArea As CModel.SubjectArea
+        Dim newSubjectArea As CModel.SubjectArea
         Dim j As Integer
         If bGridReady Then
             ' Cleared while rebuilding because writing "[New]" or a new ID into a cell raises
@@ -169,21 +169,21 @@ Public Class FSubjectAreas
             ' Stops before the last row, the empty new-row line.
             For i = 0 To grdSubjectAreas.RowCount - 2
                 If grdSubjectAreas.Item(COL_SUBJECT_AREA, i).Value Is Nothing Then grdSubjectAreas.Item(COL_SUBJECT_AREA, i).Value = "[New]"
-                newSubjetArea = New CModel.SubjectArea
-                newSubjetArea.SubjectAreaName = grdSubjectAreas.Item(COL_SUBJECT_AREA, i).Value
-                newSubjetArea.AnalysisArea = grdSubjectAreas.Item(COL_ANALYSIS_AREAS, i).Value
-                newSubjetArea.Notes = grdSubjectAreas.Item(COL_NOTES, i).Value
+                newSubjectArea = New CModel.SubjectArea
+                newSubjectArea.SubjectAreaName = grdSubjectAreas.Item(COL_SUBJECT_AREA, i).Value
+                newSubjectArea.AnalysisArea = grdSubjectAreas.Item(COL_ANALYSIS_AREAS, i).Value
+                newSubjectArea.Notes = grdSubjectAreas.Item(COL_NOTES, i).Value
                 If grdSubjectAreas.Item(COL_ID, i).Value Is Nothing Then                  'ID is empty so this is a new subject area
-                    newSubjetArea.ID = Guid.NewGuid
-                    grdSubjectAreas.Item(COL_ID, i).Value = newSubjetArea.ID
+                    newSubjectArea.ID = Guid.NewGuid
+                    grdSubjectAreas.Item(COL_ID, i).Value = newSubjectArea.ID
                 Else
-                    newSubjetArea.ID = grdSubjectAreas.Item(COL_ID, i).Value
-                    j = FindSubjectAreaIndexFromID(tmpSubjectAreas, newSubjetArea.ID.ToString)
+                    newSubjectArea.ID = grdSubjectAreas.Item(COL_ID, i).Value
+                    j = FindSubjectAreaIndexFromID(tmpSubjectAreas, newSubjectArea.ID.ToString)
                     If j <> -1 Then
-                        newSubjetArea.MeasureGroupUsages = CloneObject(tmpSubjectAreas(j).MeasureGroupUsages)
+                        newSubjectArea.MeasureGroupUsages = CloneObject(tmpSubjectAreas(j).MeasureGroupUsages)
                     End If
                 End If
-                MyModel.SubjectAreas.Add(newSubjetArea)
+                MyModel.SubjectAreas.Add(newSubjectArea)
             Next
             bGridReady = True
         End If

@@ -42,7 +42,7 @@ Module MGlobals
         InformationViewSubFolder
         Statistics
         TransformTask
-        Exterals
+        Externals
         Predictions
     End Enum
 
