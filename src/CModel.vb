@@ -128,8 +128,8 @@ Public Class CModel
             For i = 0 To My.Settings.DimAuditColumns.Count - 1
                 Column = New Column()
                 ' Both the column name and its data type are taken from the same settings entry.
-                Column.ColumnName = [MGlobals].First(My.Settings.DimAuditColumns.Item(i).ToString)
-                Column.DataType = [MGlobals].Second(My.Settings.DimAuditColumns.Item(i).ToString)
+                Column.ColumnName = MGlobals.First(My.Settings.DimAuditColumns.Item(i).ToString)
+                Column.DataType = MGlobals.Second(My.Settings.DimAuditColumns.Item(i).ToString)
                 ' Audit columns are always created non-nullable, whatever the settings entry
                 ' holds.
                 Column.Nullable = False
@@ -180,8 +180,8 @@ Public Class CModel
         'Now add the rest of the audit columns from the options 
         For i = 0 To My.Settings.FactAuditColumns.Count - 1
             Column = New Column()
-            Column.ColumnName = [MGlobals].First(My.Settings.FactAuditColumns.Item(i).ToString())
-            Column.DataType = [MGlobals].Second(My.Settings.FactAuditColumns.Item(i).ToString)
+            Column.ColumnName = MGlobals.First(My.Settings.FactAuditColumns.Item(i).ToString())
+            Column.DataType = MGlobals.Second(My.Settings.FactAuditColumns.Item(i).ToString)
             Column.Nullable = False
             Column.ID = Guid.NewGuid
             Column.Attribute_ID = Guid.Empty

@@ -63,7 +63,7 @@ Public Class FDatasource
         If rdoWinAuth.Checked Then
             sqlConn.ConnectionString &= "Integrated Security=SSPI;"
         Else
-            sqlConn.ConnectionString &= "User=" & txtUsername.Text.ToString & ";Password=" & txtPassword.Text.ToString & ";"
+            sqlConn.ConnectionString &= "User=" & txtUsername.Text & ";Password=" & txtPassword.Text & ";"
         End If
 
         Try
@@ -111,8 +111,6 @@ Public Class FDatasource
 
             Dim instance As System.Data.Sql.SqlDataSourceEnumerator = _
                System.Data.Sql.SqlDataSourceEnumerator.Instance
-
-            instance = System.Data.Sql.SqlDataSourceEnumerator.Instance
 
             ' GetDataSources searches the network and blocks the UI thread until it returns.
             Dim table As DataTable = instance.GetDataSources
@@ -195,7 +193,7 @@ Public Class FDatasource
                 If rdoWinAuth.Checked Then
                     myConn.ConnectionString &= "Integrated Security=SSPI;"
                 Else
-                    myConn.ConnectionString &= "User=" & txtUsername.Text.ToString & ";Password=" & txtPassword.Text.ToString & ";"
+                    myConn.ConnectionString &= "User=" & txtUsername.Text & ";Password=" & txtPassword.Text & ";"
                 End If
 
             Case ConnectionType.OracleClient
@@ -251,7 +249,7 @@ Public Class FDatasource
                 If rdoWinAuth.Checked Then
                     myConn.ConnectionString &= "Integrated Security=SSPI;"
                 Else
-                    myConn.ConnectionString &= "User=" & txtUsername.Text.ToString & ";Password=" & txtPassword.Text.ToString & ";"
+                    myConn.ConnectionString &= "User=" & txtUsername.Text & ";Password=" & txtPassword.Text & ";"
                 End If
 
             Case ConnectionType.SqlServerOdbc, ConnectionType.OracleOdbc, ConnectionType.JetOdbc
@@ -401,7 +399,7 @@ Public Class FDatasource
         If rdoWinAuth.Checked Then
             ConnString &= "Integrated Security=SSPI;"
         Else
-            ConnString &= "User=" & txtUsername.Text.ToString & ";Password=" & txtPassword.Text.ToString & ";"
+            ConnString &= "User=" & txtUsername.Text & ";Password=" & txtPassword.Text & ";"
         End If
 
         Try
@@ -462,7 +460,7 @@ Public Class FDatasource
                     If rdoWinAuth.Checked Then
                         ConnString &= "Integrated Security=SSPI;"
                     Else
-                        ConnString &= "User=" & txtUsername.Text.ToString & ";Password=" & txtPassword.Text.ToString & ";"
+                        ConnString &= "User=" & txtUsername.Text & ";Password=" & txtPassword.Text & ";"
                     End If
                     ' For server SRV, Windows authentication and database Sales this gives
                     ' Provider=SQLNCLI10;Server=SRV;Integrated Security=SSPI;Initial Catalog =

@@ -44,14 +44,11 @@ Public Class FDimensions
 
         Dim id As Guid
         Dim index As Integer
-        Dim selectedIndexNo As Integer
 
         MyModel.ModelChanged = True
         ' Under Mono a right-click starts editing the current cell; that edit ends here, so that
         ' ending it later does not put a deleted row back into the model.
         grdDimensions.EndEdit()
-
-        Dim selectedCount As Integer = grdDimensions.SelectedRows.Count
 
         For Each r As DataGridViewRow In grdDimensions.SelectedRows
 
@@ -149,7 +146,6 @@ Public Class FDimensions
 
         Dim rowIndex As Integer
         Dim idLoop As Integer
-        Dim id As Guid
 
         If bdimensionGridReady = True Then
 

@@ -119,9 +119,8 @@ Public Class FMatrix
             MyModel.MeasureGroups(Rowindex).DimensionUsages.Clear()
             Dim iPos As Integer
             For i = 0 To grdMatrix.Columns.Count - 1
-                ' The value is a Boolean, which a check box cell shows ticked under Mono too; Visual
-                ' Basic compares True and TriState.True both as -1.
-                If grdMatrix.Item(i, Rowindex).Value = TriState.True Then
+                ' The value is a Boolean, which a check box cell shows ticked under Mono too.
+                If grdMatrix.Item(i, Rowindex).Value = True Then
                     'Create a dimension usage
 
                     Dim DimID As Guid = GetGUIDFromDimension(grdMatrix.Columns(i).HeaderText)

@@ -66,7 +66,6 @@ Public Class FMeasureGroups
         ' Under Mono a right-click starts editing the current cell; that edit ends here, so that
         ' ending it later does not put a deleted row back into the model.
         grdMeasureGroups.EndEdit()
-        Dim i As Integer = grdMeasureGroups.SelectedRows.Count
         For Each Row As DataGridViewRow In grdMeasureGroups.SelectedRows
             If Row.Index <> grdMeasureGroups.RowCount - 1 Then
                 guidKeyValue = CType(grdMeasureGroups.Item(COL_ID, Row.Index).Value, Guid)
@@ -160,7 +159,6 @@ Public Class FMeasureGroups
 
         MyModel.MeasureGroups.Clear()
         Dim oMeasureGroup As CModel.MeasureGroup
-        Dim guidKeyValue As Guid
         Dim found As Integer
         Dim i As Integer
         ' NOTE: Last row in grid is next insert row, so skip it

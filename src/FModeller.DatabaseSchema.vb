@@ -258,19 +258,19 @@ Partial Public Class FModeller
                                 While dr.Read()
                                     ' Ordinals 0 to 6 follow the select list: name, type, length,
                                     ' precision, scale, nullable, comments.
-                                    columnName = dr.GetString(0).ToString
+                                    columnName = dr.GetString(0)
                                     info = "("
-                                    info = info & dr.GetString(1).ToString
-                                    Select Case dr.GetString(1).ToString
+                                    info = info & dr.GetString(1)
+                                    Select Case dr.GetString(1)
                                         Case "CHAR", "VARCHAR", "VARCHAR2", "NCHAR", "NVARCHAR2"
                                             info = info & " (" & dr.GetValue(2) & ")"
                                         Case "NUMBER"
-                                            If dr.GetValue("3").ToString <> "" Then
-                                                info = info & " (" & dr.GetValue("3").ToString & "." & dr.GetValue("4").ToString & ")"
+                                            If dr.GetValue(3).ToString <> "" Then
+                                                info = info & " (" & dr.GetValue(3).ToString & "." & dr.GetValue(4).ToString & ")"
                                             End If
                                     End Select
 
-                                    If dr.GetString("5").ToString = "Y" Then
+                                    If dr.GetString(5) = "Y" Then
                                         info = info & ", NULL)"
                                     Else
                                         info = info & ", NOT NULL)"
@@ -318,10 +318,10 @@ Partial Public Class FModeller
                                 Dim columnNameWithoutBrackets As String
 
                                 While dr.Read()
-                                    columnName = dr.GetString(0).ToString
+                                    columnName = dr.GetString(0)
                                     info = "("
-                                    info = info & dr.GetString(1).ToString
-                                    Select Case UCase(dr.GetString(1).ToString)
+                                    info = info & dr.GetString(1)
+                                    Select Case UCase(dr.GetString(1))
                                         Case "CHAR", "VARCHAR"
                                             info = info & " (" & dr.GetValue(2) & ")"
                                         Case "NCHAR", "NVARCHAR"
@@ -332,7 +332,7 @@ Partial Public Class FModeller
                                     End Select
                                     ' is_nullable is a bit, read as 1 or as True for nullable
                                     ' columns.
-                                    If CBool(dr.GetValue("5")) Then
+                                    If CBool(dr.GetValue(5)) Then
                                         info = info & ", NULL)"
                                     Else
                                         info = info & ", NOT NULL)"
@@ -377,16 +377,16 @@ Partial Public Class FModeller
                                 Dim columnNameWithoutBrackets As String
 
                                 While dr.Read()
-                                    columnName = dr.GetString(0).ToString
+                                    columnName = dr.GetString(0)
                                     info = "("
-                                    info = info & dr.GetString(1).ToString
-                                    Select Case UCase(dr.GetString(1).ToString)
+                                    info = info & dr.GetString(1)
+                                    Select Case UCase(dr.GetString(1))
                                         Case "CHAR", "VARCHAR"
                                             info = info & " (" & dr.GetValue(2) & ")"
                                         Case "NCHAR", "NVARCHAR"
                                             info = info & " (" & dr.GetValue(2) / 2 & ")"
                                     End Select
-                                    If CBool(dr.GetValue("5")) Then
+                                    If CBool(dr.GetValue(5)) Then
                                         info = info & ", NULL)"
                                     Else
                                         info = info & ", NOT NULL)"
@@ -429,19 +429,19 @@ Partial Public Class FModeller
                                 Dim columnNameWithoutBrackets As String
                                 Dim columnNameFull, columnTooltip As String
                                 While dr.Read()
-                                    columnName = dr.GetString(0).ToString
+                                    columnName = dr.GetString(0)
                                     info = "("
-                                    info = info & dr.GetString(1).ToString
-                                    Select Case dr.GetString(1).ToString
+                                    info = info & dr.GetString(1)
+                                    Select Case dr.GetString(1)
                                         Case "CHAR", "VARCHAR", "VARCHAR2", "NCHAR", "NVARCHAR2"
                                             info = info & " (" & dr.GetValue(2) & ")"
                                         Case "NUMBER"
-                                            If dr.GetValue("3").ToString <> "" Then
-                                                info = info & " (" & dr.GetValue("3").ToString & "." & dr.GetValue("4").ToString & ")"
+                                            If dr.GetValue(3).ToString <> "" Then
+                                                info = info & " (" & dr.GetValue(3).ToString & "." & dr.GetValue(4).ToString & ")"
                                             End If
                                     End Select
 
-                                    If dr.GetString("5").ToString = "Y" Then
+                                    If dr.GetString(5) = "Y" Then
                                         info = info & ", NULL)"
                                     Else
                                         info = info & ", NOT NULL)"

@@ -642,7 +642,7 @@ Partial Public Class FModeller
         OpenDBObject.ConnectionName = ConnName
         OpenDBObject.ConnectionType = MyModel.DatasourceConnections.Item(DSIndex).ConnectionType
         OpenDBObject.Database = MyModel.DatasourceConnections.Item(DSIndex).DatabaseName
-        DatabaseConnections.Add((OpenDBObject))
+        DatabaseConnections.Add(OpenDBObject)
 
         ' This updates treeDatabase.SelectedNode, not the node argument, so callers must select
         ' the connection node before calling. Tag 24 and image 2 mark the connection as open.

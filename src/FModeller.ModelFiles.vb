@@ -45,31 +45,31 @@ Partial Public Class FModeller
             ModelItem = New ToolStripMenuItem
             ' The leading "&" makes the slot number the menu access key, for example "&1
             ' C:\m.kimball" opens with Alt+1.
-            ModelItem.Text = "&" & 1 & " " & My.Settings.LastModelPath1.ToString
+            ModelItem.Text = "&" & 1 & " " & My.Settings.LastModelPath1
             AddHandler ModelItem.Click, AddressOf RecentModelMenuItem_Click
             mnuRecentModels.DropDownItems.Add(ModelItem)
 
             If My.Settings.LastModelPath2 <> "" Then
                 ModelItem = New ToolStripMenuItem
-                ModelItem.Text = "&" & 2 & " " & My.Settings.LastModelPath2.ToString
+                ModelItem.Text = "&" & 2 & " " & My.Settings.LastModelPath2
                 AddHandler ModelItem.Click, AddressOf RecentModelMenuItem_Click
                 mnuRecentModels.DropDownItems.Add(ModelItem)
             End If
             If My.Settings.LastModelPath3 <> "" Then
                 ModelItem = New ToolStripMenuItem
-                ModelItem.Text = "&" & 3 & " " & My.Settings.LastModelPath3.ToString
+                ModelItem.Text = "&" & 3 & " " & My.Settings.LastModelPath3
                 AddHandler ModelItem.Click, AddressOf RecentModelMenuItem_Click
                 mnuRecentModels.DropDownItems.Add(ModelItem)
             End If
             If My.Settings.LastModelPath4 <> "" Then
                 ModelItem = New ToolStripMenuItem
-                ModelItem.Text = "&" & 4 & " " & My.Settings.LastModelPath4.ToString
+                ModelItem.Text = "&" & 4 & " " & My.Settings.LastModelPath4
                 AddHandler ModelItem.Click, AddressOf RecentModelMenuItem_Click
                 mnuRecentModels.DropDownItems.Add(ModelItem)
             End If
             If My.Settings.LastModelPath5 <> "" Then
                 ModelItem = New ToolStripMenuItem
-                ModelItem.Text = "&" & 5 & " " & My.Settings.LastModelPath5.ToString
+                ModelItem.Text = "&" & 5 & " " & My.Settings.LastModelPath5
                 AddHandler ModelItem.Click, AddressOf RecentModelMenuItem_Click
                 mnuRecentModels.DropDownItems.Add(ModelItem)
             End If
@@ -128,11 +128,11 @@ Partial Public Class FModeller
     ''' dropped. Callers only call this when slot 1 differs from the current path.
     ''' </summary>
     Private Sub UpdateRecentModelsSettings()
-        My.Settings.LastModelPath5 = (My.Settings.LastModelPath4)
-        My.Settings.LastModelPath4 = (My.Settings.LastModelPath3)
-        My.Settings.LastModelPath3 = (My.Settings.LastModelPath2)
-        My.Settings.LastModelPath2 = (My.Settings.LastModelPath1)
-        My.Settings.LastModelPath1 = (ModelPath)
+        My.Settings.LastModelPath5 = My.Settings.LastModelPath4
+        My.Settings.LastModelPath4 = My.Settings.LastModelPath3
+        My.Settings.LastModelPath3 = My.Settings.LastModelPath2
+        My.Settings.LastModelPath2 = My.Settings.LastModelPath1
+        My.Settings.LastModelPath1 = ModelPath
 
     End Sub
 

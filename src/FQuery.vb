@@ -116,9 +116,9 @@ Public Class FQuery
     End Function
 
     Private Sub FQuery_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        If e.Control And e.KeyCode.ToString = "E" Then
+        If e.Control And e.KeyCode = Keys.E Then
             Execute()
-        ElseIf e.Alt And e.KeyCode.ToString = "X" Then
+        ElseIf e.Alt And e.KeyCode = Keys.X Then
             Execute()
         End If
     End Sub

@@ -36,7 +36,7 @@ Public Class FSubjectAreas
         If MyModel.SubjectAreasNotes Is Nothing Then
             txtNotes.Text = ""
         Else
-            txtNotes.Text = MyModel.SubjectAreasNotes.ToString
+            txtNotes.Text = MyModel.SubjectAreasNotes
         End If
 
         If My.Settings.ShowGUIDS Then
