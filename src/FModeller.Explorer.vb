@@ -12,20 +12,6 @@ Partial Public Class FModeller
     Dim ShuttingDown As Boolean = False
     Public QueryNum As Integer = 0
 
-#Region " Window Form Variables "
-
-#End Region
-
-#Region " Explorer Model Tree "
-
-#End Region
-
-#Region " Tabbed Docments "
-#End Region
-
-#Region " Controls "
-#End Region
-
     Public Sub New()
         ' The form starts hidden.
         Me.Visible = False

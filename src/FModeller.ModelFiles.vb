@@ -10,23 +10,6 @@ Imports System.ComponentModel
 
 Partial Public Class FModeller
     Inherits System.Windows.Forms.Form
-#Region "Declarations"
-    'Store current autoexpand status
-
-#End Region
-
-#Region "Application Attributes"
-
-
-#End Region
-
-
-#Region "Tree View Handling"
-
-    'Navigation tree in project explorer
-
-   
-#End Region
 
 #Region "ModelFiles And Paths"
 
