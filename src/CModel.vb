@@ -1,9 +1,9 @@
 Imports System.Runtime.Serialization.Formatters.Binary
 
 ''' <summary>
-''' The model is saved through BinaryFormatter, so this class and every nested type it holds must
-''' stay Serializable, and renaming or removing public fields can stop previously saved models from
-''' loading.
+''' The model is saved through XmlSerializer and copied through BinaryFormatter (CloneObject), so
+''' this class and every nested type it holds must stay Serializable, and renaming or removing
+''' public fields can stop previously saved models from loading.
 ''' </summary>
 <Serializable()> _
 Public Class CModel
